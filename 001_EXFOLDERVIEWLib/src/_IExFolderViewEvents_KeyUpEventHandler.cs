@@ -1,0 +1,14 @@
+#pragma warning disable CS1591
+
+namespace EXFOLDERVIEWLib
+{
+    using System.Runtime.InteropServices;
+    
+    
+    /// <summary>
+    /// Handler for KeyUp; KeyCode is by reference and may be changed.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _IExFolderViewEvents_KeyUpEventHandler(ref short KeyCode, short Shift);
+}
+#pragma warning restore CS1591

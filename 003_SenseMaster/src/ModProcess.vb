@@ -1,0 +1,27 @@
+Module ModProcess
+    ''' <summary>
+    ''' This counts processes named ProcNM whose window title equals Main's. When ProcNM names this
+    ''' program, it counts itself, so True means a second copy exists. KillFlag kills every match,
+    ''' including itself.
+    ''' </summary>
+    Public Function IsRunProcess(ByVal ProcNM As String, Optional ByVal KillFlag As Boolean = False) As Boolean
+        Dim ProcessList As System.Diagnostics.Process()
+        ProcessList = System.Diagnostics.Process.GetProcessesByName(ProcNM)
+        Dim ProcStart As System.Diagnostics.Process
+        Dim Cnt As Int32 = 0
+        For Each ProcStart In ProcessList
+            If ProcStart.MainWindowTitle = Main.Text Then
+                Cnt += 1
+                If KillFlag Then
+                    ProcStart.Kill()
+                End If
+            End If
+        Next
+        System.Windows.Forms.Application.DoEvents()
+        If Cnt > 1 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+End Module

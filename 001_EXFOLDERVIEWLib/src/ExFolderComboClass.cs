@@ -21,5 +21,7 @@ namespace EXFOLDERVIEWLib
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(-512)]
         public virtual extern void let_Font([In][MarshalAs(UnmanagedType.Interface)][ComAliasName("stdole.IFontDisp")] stdole.IFontDisp ppFont);
+
+        public virtual extern event _IExFolderComboEvents_NewFolderOpenedEventHandler NewFolderOpened;
     }
 }

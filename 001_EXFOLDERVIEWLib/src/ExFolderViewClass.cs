@@ -71,5 +71,379 @@ namespace EXFOLDERVIEWLib
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
         [DispId(38)]
         public virtual extern void set_EventParam([In] int Parameter, [MarshalAs(UnmanagedType.Struct)][In] object pVal);
+
+        [DispId(-501)]
+        public virtual extern uint BackColor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-513)]
+        public virtual extern uint ForeColor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-520)]
+        public virtual extern AppearanceEnum Appearance
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-504)]
+        public virtual extern BordersEnum BorderStyle
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(1)]
+        public virtual extern bool HasLines
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(2)]
+        public virtual extern bool HasButtons
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(3)]
+        public virtual extern bool HasLinesAtRoot
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(4)]
+        public virtual extern bool HideSelection
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(5)]
+        public virtual extern bool HasCheckBoxes
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(6)]
+        public virtual extern object Folders
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(7)]
+        public virtual extern bool DisplayShareName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(8)]
+        public virtual extern ShellFolders FoldersCheck
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(9)]
+        public virtual extern bool OverlayIcons
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(11)]
+        public virtual extern object SelectedFolder
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(12)]
+        public virtual extern bool EnableShellMenu
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(15)]
+        public virtual extern bool AutoUpdate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(16)]
+        public virtual extern int VisibleCount
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(18)]
+        public virtual extern bool HiddenFolders
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(19)]
+        public virtual extern ExShellFolder FirstVisibleFolder
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-514)]
+        public virtual extern bool Enabled
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(21)]
+        public virtual extern bool IconsVisible
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(22)]
+        public virtual extern string Version
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(23)]
+        public virtual extern string ExploreFromHere
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(24)]
+        public virtual extern int DropFilesCount
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(26)]
+        public virtual extern bool AllowDropFiles
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-515)]
+        public virtual extern int hwnd
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(27)]
+        public virtual extern bool PartialCheck
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(28)]
+        public virtual extern int VerticalOffset
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(29)]
+        public virtual extern int HorizontalOffset
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(30)]
+        public virtual extern int VerticalOversize
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(31)]
+        public virtual extern int HorizontalOversize
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(32)]
+        public virtual extern ScrollBarsEnum Scrollbars
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(33)]
+        public virtual extern int VerticalWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(34)]
+        public virtual extern int HorizontalHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+        }
+
+        [DispId(-521)]
+        public virtual extern int MousePointer
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(35)]
+        public virtual extern bool CanRename
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        /// <summary>
+        /// Implemented explicitly: the class's IncludeFolder is the event of the same name.
+        /// </summary>
+        [DispId(36)]
+        extern bool IExFolderView.IncludeFolder
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(37)]
+        public virtual extern int IncludeAttributeMask
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        [DispId(-522)]
+        public virtual extern stdole.IPictureDisp MouseIcon
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+            set;
+        }
+
+        /// <summary>
+        /// Indexed read-only property: the file system path of a special folder.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]
+        [DispId(10)]
+        [return: MarshalAs(UnmanagedType.BStr)]
+        public virtual extern string get_SpecialFolderPath([In] SpecialFolderPathEnum SpecialFolder);
+
+        public virtual extern event _IExFolderViewEvents_AfterCheckEventHandler AfterCheck;
+        public virtual extern event _IExFolderViewEvents_AfterCollapseEventHandler AfterCollapse;
+        public virtual extern event _IExFolderViewEvents_AfterExpandEventHandler AfterExpand;
+        public virtual extern event _IExFolderViewEvents_AfterSelChangedEventHandler AfterSelChanged;
+        public virtual extern event _IExFolderViewEvents_AfterShellMenuCommandEventHandler AfterShellMenuCommand;
+        public virtual extern event _IExFolderViewEvents_BeforeCollapseEventHandler BeforeCollapse;
+        public virtual extern event _IExFolderViewEvents_BeforeExpandEventHandler BeforeExpand;
+        public virtual extern event _IExFolderViewEvents_BeforeSelChangedEventHandler BeforeSelChanged;
+        public virtual extern event _IExFolderViewEvents_BeforeShellMenuCommandEventHandler BeforeShellMenuCommand;
+        public virtual extern event _IExFolderViewEvents_ClickEventHandler Click;
+        public virtual extern event _IExFolderViewEvents_DblClickEventHandler DblClick;
+        public virtual extern event _IExFolderViewEvents_DropFilesEventHandler DropFiles;
+        public virtual extern event _IExFolderViewEvents_DropQueryEffectEventHandler DropQueryEffect;
+        public virtual extern event _IExFolderViewEvents_IncludeFolderEventHandler IncludeFolder;
+        public virtual extern event _IExFolderViewEvents_FolderUpdateEventHandler FolderUpdate;
+        public virtual extern event _IExFolderViewEvents_KeyDownEventHandler KeyDown;
+        public virtual extern event _IExFolderViewEvents_KeyPressEventHandler KeyPress;
+        public virtual extern event _IExFolderViewEvents_KeyUpEventHandler KeyUp;
+        public virtual extern event _IExFolderViewEvents_MouseDownEventHandler MouseDown;
+        public virtual extern event _IExFolderViewEvents_MouseMoveEventHandler MouseMove;
+        public virtual extern event _IExFolderViewEvents_MouseUpEventHandler MouseUp;
+        public virtual extern event _IExFolderViewEvents_QueryContextMenuEventHandler QueryContextMenu;
     }
 }

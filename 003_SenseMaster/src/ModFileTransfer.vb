@@ -89,6 +89,7 @@ Module ModFileTransfer
             TL.Items(I).SubItems(10).Text = GetTransferFolder(TL.Items(I).SubItems(1).Text) & ExtName(tDir, "\") & "\"
 
             Call DeleteFolder(tDir)
+            ExtFolder_Add(tDir)
 
             ExtMode = "E"
             ExtractZipFile(tDir, sDir, tProg, rStatus)
@@ -107,6 +108,7 @@ Module ModFileTransfer
                Call DeleteFolder(tDir, False)
                TL.Items(I).SubItems(7).Text = "0"
                TL.Items(I).SubItems(8).Text = "Z-E_Fail"
+               PutFailList(TL.Items(I).SubItems(6).Text)
             End If
          End If
       Next
@@ -117,7 +119,7 @@ Module ModFileTransfer
          FolderInfo.FileCount = 0
          FolderInfo.FoldCount = 0
          Select Case TL.Items(I).SubItems(8).Text
-            Case "F"
+            Case "F", "Z-E_Fail"
                FolderInfo.FileCount = 1
             Case Else
                Call DetailFolderInfo1(TL.Items(I).SubItems(5).Text)
@@ -243,7 +245,7 @@ Module ModFileTransfer
             Next
          End If
 
-         If FmCate = "BookShare" Or FmCate = "NLS" Or FmCate = "RFB&D" Or (FmCate = "DAISY" AndAlso wFmAudioDocument <> "") Then
+         If ((FmCate = "BookShare" Or FmCate = "NLS" Or FmCate = "RFB&D") AndAlso wFmTemp <> "") Or (FmCate = "DAISY" AndAlso wFmAudioDocument <> "") Then
 
          Else
             If ExtOK = True Then
@@ -288,6 +290,7 @@ Module ModFileTransfer
       WorkFlag = True
       wFileCnt = wFileCnt + 1
 
+      ToFile = System.IO.Path.GetFullPath(ToFile)
       tFile = ""
       tFile = ExtName(ToFile, "\")
       tDir = Mid(ToFile, 1, Len(ToFile) - Len(tFile) - 1)

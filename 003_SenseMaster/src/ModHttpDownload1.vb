@@ -97,7 +97,8 @@ Module ModHttpDownload1
       Try
          ErorFlag = False
          WorkFlag = True
-         My.Computer.Network.DownloadFile(url, LocDownloadFile, "", "", True, 10000, True)
+         ' Mono's runtime can't build the progress dialog (it throws), so it is shown on .NET only.
+         My.Computer.Network.DownloadFile(url, LocDownloadFile, "", "", Type.GetType("Mono.Runtime") Is Nothing, 10000, True)
          If My.Computer.FileSystem.GetFileInfo(LocDownloadFile).Length > 1 Then
             Return True
          End If

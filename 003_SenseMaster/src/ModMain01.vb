@@ -117,6 +117,7 @@ Module ModMain01
                 ' always dropped.
                 Dim TempFile = ExtListDir & "\" & Mid(FileIs.Name, 1, Len(FileIs.Name) - 4)    '압축파일 이름의 폴더를 temp 에
                 DeleteFolder(TempFile, True) ' 중간에 강제 종료 되었을 경우! 동일 이름 폴더 
+                ExtFolder_Add(TempFile)
                 MainSearch.GBox1.Visible = True
                 ExtMode = "L"
                 ExtractZipFile(TempFile, FileIs.Path, pBar2, sText2)

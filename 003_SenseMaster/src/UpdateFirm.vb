@@ -171,7 +171,7 @@ Public Class UpdateFirm
                 If ModelNM = "XT" Then
                     eData(9) = NewVerText
                 ElseIf ModelNM = "DS" Then
-                    eData(11) = NewVerText
+                    eData(12) = NewVerText
                 Else
                     eData(10) = NewVerText
                 End If
@@ -256,8 +256,9 @@ Public Class UpdateFirm
             If fld.SubFolders.Count > 0 Then
                 For Each SelSubFolder In fld.SubFolders
                     If (fUpdateF = "N") Or (EscTransfer = True) Then Exit For
-                    SubFolder = Mid(SelSubFolder.Path, Len(ZipFolder) + 1)
+                    SubFolder = Mid(SelSubFolder.Path, Len(ZipFolder) + 2) & "\"
                     Result = Result + TransfertoDevce(SelSubFolder.Path)
+                    fUpdateF = "T"
                 Next
             End If
             fUpdateF = "N"

@@ -27,7 +27,7 @@ Namespace My.Resources
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("SenseMaster.SenseMaster", GetType(Global.SenseMaster.SenseMaster).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("SenseMaster.SenseMaster", GetType(Global.SenseMaster.My.Resources.SenseMaster).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan

@@ -36,6 +36,7 @@ Module ModHttpDownload1
             Dim myHttpWebRequest As HttpWebRequest = CType(WebRequest.Create("http://www.google.com"), HttpWebRequest)
 
             Dim myHttpWebResponse As HttpWebResponse = CType(myHttpWebRequest.GetResponse(), HttpWebResponse)
+            myHttpWebResponse.Close()
             Return True
         Catch ex As Exception
             interConnIs = False
@@ -83,6 +84,7 @@ Module ModHttpDownload1
             page = reader.ReadToEnd
             reader.Close()
          End If
+         response.Close()
 
          Return page
       Catch ex As System.Exception

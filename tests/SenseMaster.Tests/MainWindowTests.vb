@@ -103,6 +103,19 @@ Public Class MainWindowTests
         Assert.That(TmpZipPswd, [Is].EqualTo("secret"))
     End Sub
 
+    <Test>
+    Public Sub ClosingSavesTheSettingsAndDeletesTheExtractedZips()
+        Dim extracted As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "Data", "ExtractFiles", "Share")
+        Assert.That(Directory.Exists(extracted), [Is].True, "the search looked inside the zip")
+        eData(4) = "-1"
+
+        Window.Close()
+
+        Assert.That(Directory.Exists(extracted), [Is].False)
+        Assert.That(File.ReadAllLines(Path.Combine(AppFiles, "BasicInfo.TXT")), [Has].Member("D1" & Folder), "the remembered folder becomes the default")
+        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+    End Sub
+
     Private Function Flagged() As String()
         Return Window.FList.Items.Cast(Of ListViewItem)().Where(Function(r) r.SubItems(3).Text = "ADD").Select(Function(r) r.Text).ToArray()
     End Function

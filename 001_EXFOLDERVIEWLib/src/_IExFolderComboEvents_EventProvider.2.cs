@@ -33,6 +33,7 @@ namespace EXFOLDERVIEWLib
             }
         }
 
+        // Each event of the interface goes to its add_ and remove_ methods.
         event _IExFolderComboEvents_NewFolderOpenedEventHandler _IExFolderComboEvents_Event.NewFolderOpened { add { add_NewFolderOpened(value); } remove { remove_NewFolderOpened(value); } }
     }
 }

@@ -3,8 +3,8 @@ using System.Runtime.InteropServices;
 namespace EXFOLDERVIEWLib
 {
     /// <summary>
-    /// The events of _IExFolderViewEvents as .NET events. The runtime hooks them up through _IExFolderViewEvents_EventProvider,
-    /// which it creates for a control object when its first handler is added.
+    /// The events of _IExFolderViewEvents as .NET events. The runtime hooks them up through
+    /// _IExFolderViewEvents_EventProvider, which it creates for a control object when its first handler is added.
     /// </summary>
     [ComEventInterface(typeof(_IExFolderViewEvents), typeof(_IExFolderViewEvents_EventProvider))]
     [TypeLibType(TypeLibTypeFlags.FHidden)]

@@ -33,6 +33,7 @@ namespace EXFOLDERVIEWLib
             }
         }
 
+        // Each event of the interface goes to its add_ and remove_ methods.
         event _IExFolderViewEvents_KeyDownEventHandler _IExFolderViewEvents_Event.KeyDown { add { add_KeyDown(value); } remove { remove_KeyDown(value); } }
         event _IExFolderViewEvents_KeyUpEventHandler _IExFolderViewEvents_Event.KeyUp { add { add_KeyUp(value); } remove { remove_KeyUp(value); } }
         event _IExFolderViewEvents_KeyPressEventHandler _IExFolderViewEvents_Event.KeyPress { add { add_KeyPress(value); } remove { remove_KeyPress(value); } }

@@ -6,6 +6,13 @@ Imports System.IO
 
 Namespace Scripting
 
+    Friend Module PathParts
+        ''' <summary>Where the last "\" or "/" of a path stands: the name follows it.</summary>
+        Function LastSeparator(ByVal FullPath As String) As Integer
+            Return FullPath.LastIndexOfAny({"\"c, "/"c})
+        End Function
+    End Module
+
     Public Class FileSystemObject
         Public Function GetFolder(ByVal FolderPath As String) As Folder
             If Not Directory.Exists(FolderPath) Then Throw New DirectoryNotFoundException("Path not found: " & FolderPath)
@@ -46,7 +53,7 @@ Namespace Scripting
 
         Public ReadOnly Property Name As String
             Get
-                Return FolderPath.Substring(FolderPath.LastIndexOfAny({"\"c, "/"c}) + 1)
+                Return FolderPath.Substring(LastSeparator(FolderPath) + 1)
             End Get
         End Property
 
@@ -100,7 +107,7 @@ Namespace Scripting
 
         Public ReadOnly Property Name As String
             Get
-                Return FilePath.Substring(FilePath.LastIndexOfAny({"\"c, "/"c}) + 1)
+                Return FilePath.Substring(LastSeparator(FilePath) + 1)
             End Get
         End Property
 
@@ -112,7 +119,7 @@ Namespace Scripting
 
         Public ReadOnly Property ParentFolder As Folder
             Get
-                Return New Folder(FilePath.Substring(0, FilePath.LastIndexOfAny({"\"c, "/"c})))
+                Return New Folder(FilePath.Substring(0, LastSeparator(FilePath)))
             End Get
         End Property
 

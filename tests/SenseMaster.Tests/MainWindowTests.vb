@@ -5,7 +5,7 @@ Public Class MainWindowTests
 
     <SetUp>
     Public Sub MakeFolderAndSearch()
-        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+        File.Delete(BasicInfoFile)
         Folder = NewFolder()
         WriteFile(Path.Combine(Folder, "song.mp3"), 3000)
         File.WriteAllText(Path.Combine(Folder, "notes.txt"), "notes")
@@ -95,7 +95,7 @@ Public Class MainWindowTests
         BasicInfoWrite()
         Array.Clear(eData, 0, eData.Length)
         EnvInfoRead()
-        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+        File.Delete(BasicInfoFile)
 
         Assert.That(eData, [Is].EqualTo(saved))
         Assert.That({eData(3), eData(4), eData(5), eData(11)}, [Is].EqualTo({Folder, "-1", "-1", "0"}))
@@ -112,8 +112,8 @@ Public Class MainWindowTests
         Window.Close()
 
         Assert.That(Directory.Exists(extracted), [Is].False)
-        Assert.That(File.ReadAllLines(Path.Combine(AppFiles, "BasicInfo.TXT")), [Has].Member("D1" & Folder), "the remembered folder becomes the default")
-        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+        Assert.That(File.ReadAllLines(BasicInfoFile), [Has].Member("D1" & Folder), "the remembered folder becomes the default")
+        File.Delete(BasicInfoFile)
     End Sub
 
     Private Function Flagged() As String()

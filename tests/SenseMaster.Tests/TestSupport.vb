@@ -20,9 +20,10 @@ Module TestSupport
         Return window
     End Function
 
-    ReadOnly Property AppFiles As String
+    ''' <summary>The settings file that BasicInfoWrite writes beside the program.</summary>
+    ReadOnly Property BasicInfoFile As String
         Get
-            Return Path.Combine(TestContext.CurrentContext.TestDirectory, "Data", "AppFiles")
+            Return Path.Combine(TestContext.CurrentContext.TestDirectory, "Data", "AppFiles", "BasicInfo.TXT")
         End Get
     End Property
 

@@ -29,7 +29,7 @@ Public Class UpdateTests
 
     <SetUp>
     Public Sub ServeVersionLists()
-        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+        File.Delete(BasicInfoFile)
         Dim upgrade As String = Path.Combine(WebRoot, "Upgrade", "SenseMaster")
         WriteText(Path.Combine(upgrade, "CompanionUpgrade.txt"), "SenseMaster_2.0.zip")
         MakeBookZip(Path.Combine(upgrade, "SenseMaster_2.0.zip"), "package", New Dictionary(Of String, Byte()) From {{"SenseMaster.exe.new", New Byte(299) {}}})
@@ -40,7 +40,7 @@ Public Class UpdateTests
     Public Sub AutoUpdateAtStartDownloadsExtractsAndRecordsTheNewVersion()
         Dim window As Global.SenseMaster.Main = Global.SenseMaster.My.MyProject.Forms.Main
         window.Close()
-        File.WriteAllText(Path.Combine(AppFiles, "BasicInfo.TXT"), "U11" & vbLf & "X1SenseMaster_1.0.zip" & vbLf)
+        File.WriteAllText(BasicInfoFile, "U11" & vbLf & "X1SenseMaster_1.0.zip" & vbLf)
         Dim downloads As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "Data", "DownloadFiles", "AppFiles")
 
         ShownMain()
@@ -48,8 +48,8 @@ Public Class UpdateTests
         Assert.That(File.Exists(Path.Combine(downloads, "SenseMaster_2.0.zip")), [Is].True)
         Assert.That(File.Exists(Path.Combine(downloads, "ExtractFiles", "SenseMaster.exe.new")), [Is].True)
         Assert.That(eData(8), [Is].EqualTo("SenseMaster_2.0.zip"))
-        Assert.That(File.ReadAllText(Path.Combine(AppFiles, "BasicInfo.TXT")), [Does].Contain("X1SenseMaster_2.0.zip"), "saved as the window closes for the restart")
-        File.Delete(Path.Combine(AppFiles, "BasicInfo.TXT"))
+        Assert.That(File.ReadAllText(BasicInfoFile), [Does].Contain("X1SenseMaster_2.0.zip"), "saved as the window closes for the restart")
+        File.Delete(BasicInfoFile)
     End Sub
 
     <Test>

@@ -19,3 +19,6 @@ server=$!
 trap 'kill $server' EXIT
 export http_proxy="http://127.0.0.1:$port" MONO_IOMAP=all
 mono "$here/003_SenseMaster/src/bin/Release/net48/SenseMaster.exe"
+# After a program update, SenseMasterRestart.EXE starts SenseMaster again: the web server stays up
+# until that copy has ended too.
+while pgrep -f 'SenseMaster(Restart)?\.(exe|EXE)' > /dev/null; do sleep 1; done

@@ -71,8 +71,7 @@ Public Class Main
             GetAppVersion()
             If interConnIs AndAlso GetNeedUpdate() Then
                 autoDown = True
-                UpdateApp.ShowDialog()
-                UpdateApp.Dispose()
+                ShowUpdateApp()
             End If
         End If
     End Sub
@@ -163,8 +162,20 @@ Public Class Main
     End Sub
 
     Private Sub mUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mUpdate.Click
+        ShowUpdateApp()
+    End Sub
+
+    ''' <summary>
+    ''' A finished update closes this window from inside UpdateApp. Mono then posts no quit message
+    ''' (the dialog's loop is current), so the process would keep running; it is posted here.
+    ''' </summary>
+    Private Sub ShowUpdateApp()
         UpdateApp.ShowDialog()
         UpdateApp.Dispose()
+        If IsDisposed AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+            My.Application.ApplicationContext.MainForm = Nothing
+            My.Application.ApplicationContext.ExitThread()
+        End If
     End Sub
 
     Private Sub mReadme_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mReadme.Click

@@ -42,6 +42,8 @@ Public Class UpdateTests
         window.Close()
         File.WriteAllText(BasicInfoFile, "U11" & vbLf & "X1SenseMaster_1.0.zip" & vbLf)
         Dim downloads As String = Path.Combine(TestContext.CurrentContext.TestDirectory, "Data", "DownloadFiles", "AppFiles")
+        ' Without the restart program, the update ends here instead of starting SenseMaster from the test folder.
+        File.Delete(Path.Combine(TestContext.CurrentContext.TestDirectory, "SenseMasterRestart.EXE"))
 
         ShownMain()
 

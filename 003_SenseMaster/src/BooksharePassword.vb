@@ -40,10 +40,10 @@ Public Class BooksharePassword
         TmpZipPswd = tBookPswd.Text
         If cSavePass.Checked Then
             ' "-1" and "0" are read back by CBool at load as True and False. The password is
-            ' stored only when remembering is on.
+            ' stored only when remembering is on; turning it off drops the stored one.
             eData(2) = "-1" : eData(1) = tBookPswd.Text
         Else
-            eData(2) = "0"
+            eData(2) = "0" : eData(1) = ""
         End If
         Me.Close()
     End Sub

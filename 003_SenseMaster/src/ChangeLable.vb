@@ -5,7 +5,7 @@ Public Class ChangeLable
     ''' <summary>
     ''' The ANSI entry point is used, so the label is passed as an ANSI string.
     ''' </summary>
-    Private Declare Function SetVolumeLabel Lib "kernel32" Alias "SetVolumeLabelA" (ByVal lpRootPathName As String, ByVal lpVolumeName As String) As Long
+    Private Declare Function SetVolumeLabel Lib "kernel32" Alias "SetVolumeLabelA" (ByVal lpRootPathName As String, ByVal lpVolumeName As String) As Integer
 
     Private Sub ChangeLable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -66,9 +66,8 @@ Public Class ChangeLable
         Dim r As Long
 
         On Error Resume Next
-        r = SetVolumeLabel(DriveLetter, NewDriveVolume)
+        r = SetVolumeLabel(DriveLetter & "\", NewDriveVolume)
         ChangeVolumeLabel = IIf(r = 0, False, True)
-        ChangeVolumeLabel = True
 
     End Function
 

@@ -117,6 +117,8 @@ Public Class FileTransfer
             ' ErorFlag set during the copy skips the completed state and the tray notice.
             If ErorFlag Then
                 Call WorkOut(Me)
+                bClose.Enabled = True
+                WorkFlag = False
                 Exit Sub
             End If
 
@@ -176,11 +178,11 @@ Public Class FileTransfer
 
 
     ''' <summary>
-    ''' Enter in the drive list starts the transfer, the same as OK.
+    ''' Enter in the drive list starts the transfer, the same as OK, and only while OK is enabled.
     ''' </summary>
     Private Sub DriveList_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles DriveList.PreviewKeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Enter Then
-            Call bTransfer_Click(sender, e)
+            bTransfer.PerformClick()
         End If
     End Sub
 

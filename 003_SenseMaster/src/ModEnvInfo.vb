@@ -132,14 +132,14 @@ Module ModEnvInfo
 		Try
 			fPath = My.Application.Info.DirectoryPath & "\Data\AppFiles\BasicInfo.TXT"
 			FileOpen(1, fPath, OpenMode.Output, OpenAccess.Default)
+            If IsNumeric(eData(4)) = False Then eData(4) = CStr(0)
+            If IsNumeric(eData(5)) = False Then eData(5) = CStr(0)
 			PrintLine(1, ("P1" & eData(1)))
 			PrintLine(1, ("P2" & eData(2)))
 			PrintLine(1, ("D1" & eData(3)))
 			PrintLine(1, ("D2" & eData(4)))
 			PrintLine(1, ("U1" & eData(5)))
 			PrintLine(1, ("U4" & eData(11)))
-            If IsNumeric(eData(4)) = False Then eData(4) = CStr(0)
-            If IsNumeric(eData(5)) = False Then eData(5) = CStr(0)
 			PrintLine(1, ("U3" & eData(6)))
 			PrintLine(1, ("U9" & eData(7)))
 			PrintLine(1, ("X1" & eData(8)))
@@ -149,6 +149,7 @@ Module ModEnvInfo
 			FileClose(1)
 		Catch ex As Exception
 			FileClose(1)
+            MessageBox.Show(ex.Message)
 		End Try
 		
 	End Sub

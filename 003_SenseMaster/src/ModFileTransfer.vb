@@ -286,6 +286,7 @@ Module ModFileTransfer
       Dim tFileName As String = ""
       Dim tFile As String
       Dim cppFile() As Byte
+      Dim fr As System.IO.FileStream = Nothing, fw1 As System.IO.FileStream = Nothing
     Try
       WorkFlag = True
       wFileCnt = wFileCnt + 1
@@ -313,14 +314,14 @@ Module ModFileTransfer
       cProg.Value = 0
 
       Dim FI As System.IO.FileInfo = New System.IO.FileInfo(FmFile)
-      Dim fr As System.IO.FileStream = FI.OpenRead()
+      fr = FI.OpenRead()
       Dim FileLength As Integer = CInt(FI.Length)
       ReDim cppFile(0 To FileLength)
 
       Dim AllDone As Integer = fr.Read(cppFile, 0, FileLength)
       fr.Close()
 
-      Dim fw1 As New System.IO.FileStream(ToFile, IO.FileMode.Create)
+      fw1 = New System.IO.FileStream(ToFile, IO.FileMode.Create)
       Dim LastCnt As Integer = cppFile.Length - 1
       Dim amtCopy As Integer
       Dim wP As Integer
@@ -357,11 +358,19 @@ Module ModFileTransfer
       Next
 
       fw1.Close()
+      ' A copy stopped part way leaves no cut file behind and is not counted.
+      If LastCnt > 0 Then
+         System.IO.File.Delete(ToFile)
+         wFileCnt = wFileCnt - 1
+         Return False
+      End If
 
       FI = Nothing
       Erase cppFile
       Return True
     Catch ex As System.Exception
+       If fr IsNot Nothing Then fr.Close()
+       If fw1 IsNot Nothing Then fw1.Close()
        wFileCnt = wFileCnt - 1
        PutFailList(ExtName(FmFile, "\"))
        Return False

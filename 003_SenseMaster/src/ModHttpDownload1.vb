@@ -63,6 +63,7 @@ Module ModHttpDownload1
       Dim wc As New WebClient
       rd = New StreamReader(wc.OpenRead(url))
       page = rd.ReadToEnd
+      rd.Close()
 
       Return page
    End Function

@@ -430,7 +430,7 @@ Module ModMain01
                 ' exception leaves the buttons as they were last set.
                 Main.aAddRemove.Enabled = False
                 Main.bAddRemoveQ.Enabled = False
-                If .Items.Count > 0 Then
+                If .Items.Count > 0 AndAlso .FocusedItem IsNot Nothing Then
                     pListInx(1) = .FocusedItem.Index
                     If .Items(pListInx(1)).SubItems(3).Text = "ADD" Then
                         Main.aAddRemove.Text = My.Resources.SenseMaster.MENU_FILE_ACTION_ADD

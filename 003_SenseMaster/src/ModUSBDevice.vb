@@ -205,16 +205,16 @@ Module ModUSBDevice
         On Error Resume Next
         SDCardDrv = ""
         For Idx As Int16 = 1 To 10
-            ' This is (DriveFW = "1" And label is not BookSense) Or the size in GB at two decimals
-            ' is not 3.65. For example, 3737.6 MB / 1024 formats as "3.65".
+            ' The SD card has DriveFW = "1", a label that is not BookSense, and a size in GB at two
+            ' decimals that is not 3.65. For example, 3737.6 MB / 1024 formats as "3.65".
             If USBDisk(Idx).DriveFW = "1" And Not UCase(USBDisk(Idx).DeviceNM) = UCase("BookSense") _
-                Or Not Format(USBDisk(Idx).TotalSpace / 1024, "##0.00") = 3.65 Then
+                And Not Format(USBDisk(Idx).TotalSpace / 1024, "##0.00") = 3.65 Then
                 SDCardDrv = USBDisk(Idx).DeviceID & ":"
                 SDCardNM = USBDisk(Idx).DeviceNM
                 Exit For
             End If
         Next
-        ' A blank slot yields just ":", so a length over 1 requires a real drive letter.
+        ' A matched slot with no letter would yield just ":", so a length over 1 requires a real drive letter.
         If SDCardDrv.Length > 1 Then
             ChangeLable.bOK.Enabled = True
             Application.DoEvents()

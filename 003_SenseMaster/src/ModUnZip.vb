@@ -110,7 +110,7 @@ Module ModUnZip
                         ZipPass = True
                         ' Mode "E" extracts every entry and uses TmpZipPswd for encrypted ones.
                         ' Any other mode extracts only the first .opf, ncc.htm or ncc.html entry,
-                        ' compared case-insensitively, and then stops.
+                        ' compared case-insensitively, with TmpZipPswd too, and then stops.
                         If ExtMode = "E" Then
                             If zipEntry.UsesEncryption = True Then
                                 zipEntry.ExtractWithPassword(ExtractDir, ExtractExistingFileAction.OverwriteSilently, TmpZipPswd)
@@ -121,7 +121,7 @@ Module ModUnZip
                             If UCase(zipEntry.FileName) Like "*.OPF" Or UCase(zipEntry.FileName) Like "*NCC.HTM" _
                                 Or UCase(zipEntry.FileName) Like "*NCC.HTML" Then
 
-                                zipEntry.Extract(ExtractDir, ExtractExistingFileAction.OverwriteSilently)
+                                zipEntry.ExtractWithPassword(ExtractDir, ExtractExistingFileAction.OverwriteSilently, TmpZipPswd)
                                 Exit For
                             End If
 
@@ -135,6 +135,7 @@ Module ModUnZip
                 ' through to the checks below.
                 If ExtMode = "E" And UnZcnt = 0 Then
                     UnZcnt = 9
+                    nFilesCompleted = 0
                     Continue Do
                 ElseIf exp1.Message = mData(50) Then
                     Dim PswdDialog As DialogResult

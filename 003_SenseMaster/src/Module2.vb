@@ -3,7 +3,7 @@ Option Explicit On
 
 Module Module2
 
-	Public Declare Function InternetGetConnectedState Lib "wininet" (ByRef dwFlags As Long, ByVal dwReserved As Long) As Long
+	Public Declare Function InternetGetConnectedState Lib "wininet" (ByRef dwFlags As Integer, ByVal dwReserved As Integer) As Integer
 	Public FileList As FileInfoList
     Public FolderInfo As FolderInfoList
 
@@ -120,8 +120,10 @@ Module Module2
 		foSub = fso.GetFolder(FolderNM)
 		
 		With foSub
-			FolderInfo.FoldSize = CStr(.Size)
 			FolderInfo.FileCount = FolderInfo.FileCount + .Files.Count
+			For Each fil As Scripting.File In .Files
+				lFilSize = lFilSize + fil.Size
+			Next
 		End With
 		
 		If WorkFlag = False Then
@@ -144,6 +146,7 @@ Module Module2
 			End If
 		End If
 		
+		FolderInfo.FoldSize = CStr(foSub.Size)
 		foSub = Nothing
         fso = Nothing
 		
@@ -217,7 +220,7 @@ Module Module2
         Dim strTime As String
 
         strTime = ""
-        If TheTime > 60 Then
+        If TheTime >= 60 Then
             TSec = TheTime
             TMin = TSec / 60
             TMin = Int(TMin)
@@ -228,19 +231,19 @@ Module Module2
             If THour < 0 Then THour = 0
             If TMin < 0 Then TMin = 0
             If TSec < 0 Then TSec = 0
-            strTime = Format(strTime, "HH:MM:SS")
+            strTime = Format(CDate(strTime), "HH:mm:ss")
         End If
         If TheTime < 60 Then
             strTime = "00:00:" & TheTime
-            strTime = Format(strTime, "HH:MM:SS")
+            strTime = Format(CDate(strTime), "HH:mm:ss")
         End If
         ConvertTime = strTime
     End Function
 	
 	Public Sub TimeDelay(ByVal dTime As Integer)
-        Dim xTime As Long
+        Dim xTime As Double
 
-        xTime = System.Math.Round(Microsoft.VisualBasic.Timer)
+        xTime = Microsoft.VisualBasic.Timer
         Do While xTime + (dTime / 1000) >= Microsoft.VisualBasic.Timer
             System.Windows.Forms.Application.DoEvents()
         Loop

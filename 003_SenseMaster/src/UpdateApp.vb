@@ -118,10 +118,12 @@ Public Class UpdateApp
             Application.DoEvents()
 
             DownloadFile = HttpServer & "/Upgrade/SenseMaster/" & NewVerText
-            LocDownFile = LocFolder & NewVerText
+            LocDownFile = LocFolder & IO.Path.GetFileName(Replace(NewVerText, "\", "/"))
             IO.File.Delete(LocDownFile)
             msgtext = GetVersionInnfo(DownloadFile, False, True)
             If msgtext = "" And DownloadFileSize = 0 And Not autoDown Then
+                bDownload.Enabled = True
+                WorkFlag = False
                 Exit Sub
             End If
 
@@ -149,9 +151,10 @@ Public Class UpdateApp
                     Application.DoEvents()
                 Loop
                 GBox1.Visible = False
+                If Not ZipSucc Then ErorFlag = True
 
-                eData(8) = NewVerText ''AppVersion
-                lState.Text = mData(33) 'Update finished.
+                If Not ErorFlag Then eData(8) = NewVerText ''AppVersion
+                If Not ErorFlag Then lState.Text = mData(33) 'Update finished.
                 Application.DoEvents()
 
                 If Not ErorFlag Then
@@ -168,6 +171,7 @@ Public Class UpdateApp
         Catch ex As Exception
             WorkFlag = False
             GBox1.Visible = False
+            bDownload.Enabled = True
             MessageBox.Show(ex.Message, Me.Text)
         End Try
     End Sub

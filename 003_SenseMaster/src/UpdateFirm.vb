@@ -114,12 +114,12 @@ Public Class UpdateFirm
             Next
             nText(0) = Mid(NewVerText, 1, g + 3)
             Dim h As Integer
-            For h = g To Len(NewVerText)
+            For h = g + 4 To Len(NewVerText)
                 If Mid(NewVerText, h, 4) = ".zip" Then
                     Exit For
                 End If
             Next
-            nText(1) = Mid(NewVerText, Len(nText(0)) + 2, h + 5)
+            nText(1) = Mid(NewVerText, Len(nText(0)) + 2, h + 2 - Len(nText(0)))
             nText(2) = Mid(NewVerText, Len(nText(0)) + Len(nText(1)) + 3)
         End If
     End Sub
@@ -139,11 +139,14 @@ Public Class UpdateFirm
             Else
                 DownloadFile = HttpServer & "/Upgrade/SenseMaster/" & NewVerText
             End If
-            LocDownFile = LocFolder & NewVerText
+            LocDownFile = LocFolder & SI.Path.GetFileName(Replace(NewVerText, "\", "/"))
             SI.File.Delete(LocDownFile)
             Dim ReceiveStr As String = GetVersionInnfo(DownloadFile, False, True)
             If ReceiveStr = "" And DownloadFileSize = 0 Then
                 interConnIs = False
+                fUpdateF = "N"
+                bDownload.Enabled = True
+                bClose.Enabled = True
                 Exit Sub
             End If
 
@@ -179,6 +182,9 @@ Public Class UpdateFirm
             fUpdateF = "N"
         Catch ex As Exception
             WorkFlag = False
+            fUpdateF = "N"
+            bDownload.Enabled = True
+            bClose.Enabled = True
             MessageBox.Show(ex.Message, Text)
         End Try
     End Sub
@@ -219,7 +225,7 @@ Public Class UpdateFirm
             PBar1.Visible = True
             PBar2.Visible = True
             SubFolder = ""
-            If EscTransfer = False Then TransfertoDevce(ZipFolder)
+            If EscTransfer = False AndAlso TransfertoDevce(ZipFolder) > 0 Then WorkFlag = False
             fUpdateF = "N"
             WorkOut(Me)
             If ZipPass = True Then
@@ -227,7 +233,7 @@ Public Class UpdateFirm
                     MessageBox.Show(mData(36), Text)
                 ElseIf EscExtract = True Then
                 Else
-                    If WorkFlag = True Then MessageBox.Show(mData(45), Text)
+                    If WorkFlag = True Then MessageBox.Show(mData(45), Text) Else MessageBox.Show(mData(36) & ". " & mData(39), Text)
                 End If
             End If
             Me.Close()
@@ -250,7 +256,7 @@ Public Class UpdateFirm
             fld = fso.GetFolder(SelFolder)
             '################----------------#########################-----------############################################3
             For Each fil In fld.Files
-                CopyFileTransfer(fil.Path, FirmDrive & "\" & SubFolder & fil.Name, PBar1, PBar2, "F", FileTransfer.rTransInfo, FileTransfer.rTransInfoCurrent)
+                If Not CopyFileTransfer(fil.Path, FirmDrive & "\" & SubFolder & fil.Name, PBar1, PBar2, "F", FileTransfer.rTransInfo, FileTransfer.rTransInfoCurrent) Then Result = Result + 1
                 If (fUpdateF = "N") Or (EscTransfer = True) Then Exit For
             Next
             If fld.SubFolders.Count > 0 Then
@@ -264,6 +270,7 @@ Public Class UpdateFirm
             fUpdateF = "N"
         Catch ex As Exception
             WorkFlag = False
+            Result = Result + 1
         End Try
         Return Result
     End Function
@@ -308,10 +315,10 @@ Public Class UpdateFirm
     Private Function bTransChk(Optional ByVal FileNM As String = "") As Boolean
         If FileNM = "" Then FileNM = NewVerText
         Dim LaVersion As Boolean
-        LocDownFile = LocFolder & FileNM
+        LocDownFile = LocFolder & SI.Path.GetFileName(Replace(FileNM, "\", "/"))
         Dim FileReadyIs, FirmDriveSub As Boolean
         bTransfer.Enabled = False
-        lLasVersion.Text = FileVersionIs(FileNM)
+        lLasVersion.Text = FileVersionIs(NewVerText)
         FileReadyIs = SI.File.Exists(LocDownFile)
 
         FirmDriveSub = SetFirmDrive()

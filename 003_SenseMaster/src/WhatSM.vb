@@ -20,10 +20,7 @@ Public Class WhatSM
 
 
         fi = My.Computer.FileSystem.GetFileInfo(sPath & "\SenseMaster.exe")
-        sBuildDate = fi.LastWriteTime
-        ' Keeps the first 10 characters, which is the date part only when the culture's short date
-        ' is that long.
-        sBuildDate = Strings.Left(sBuildDate, 10)
+        sBuildDate = FormatDateTime(fi.LastWriteTime, DateFormat.ShortDate)
 
         sVer = ""
         sVer = sVer & vbCr

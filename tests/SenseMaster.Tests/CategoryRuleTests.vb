@@ -51,6 +51,21 @@ Public Class CategoryRuleTests
     End Sub
 
     <Test>
+    Public Sub ZipWithAnEncryptedPackageFileIsReadWithThePassword()
+        Dim folder As String = NewFolder()
+        Using zip As New Ionic.Zip.ZipFile()
+            zip.Password = "secret"
+            zip.AddEntry("book.opf", BookMetadata("<dc:Identifier scheme=""BKSH"">bookshare-3</dc:Identifier>", "Locked Book"))
+            zip.Save(Path.Combine(folder, "Locked.zip"))
+        End Using
+        TmpZipPswd = "secret"
+
+        AnsweringMessageBoxes(Sub() SearchFolder(Window, folder))
+
+        Assert.That(Rows(Window.FList), [Is].EqualTo({"Locked Book | BookShare | \DAISY\Bookshare\Locked Book\"}))
+    End Sub
+
+    <Test>
     Public Sub BooksInsideAnAudioFolderAreCollectedApart()
         Dim folder As String = FolderOf("intro.mp3", Path.Combine("book", "part1.mp3"))
         File.WriteAllText(Path.Combine(folder, "book", "book.opf"), BookMetadata("<dc:Identifier scheme=""DTB"">US-NLS-DB1</dc:Identifier>", "Inner"))

@@ -31,6 +31,10 @@ Public Class DeviceTests
         Assert.That({FirmDrive, SDCardDrv, SDCardNM}, [Is].EqualTo({"E:", "E:", "SENSE"}))
         Assert.That({Window.bTransfer.Enabled, Window.aTransfer.Enabled}, [Is].EqualTo({True, True}))
 
+        Environment.SetEnvironmentVariable("SENSEMASTER_USB_DEVICE", "0054,E,BOOKSENSE,1")
+        GetUSBHubDriveInfo(eData(7))
+        Assert.That({FirmDrive, SDCardDrv}, [Is].EqualTo({"E:", ""}), "the drive labelled as the device is not its SD card")
+
         Environment.SetEnvironmentVariable("SENSEMASTER_USB_DEVICE", "0099,E,SENSE,1")
         GetUSBHubDriveInfo(eData(7))
         Assert.That(LinkDevice, [Is].False, "another product id is not the reader")
@@ -38,7 +42,7 @@ Public Class DeviceTests
         Environment.SetEnvironmentVariable("SENSEMASTER_USB_DEVICE", Nothing)
         GetUSBHubDriveInfo(eData(7))
         Assert.That({LinkDevice, Window.bTransfer.Enabled, Window.aTransfer.Enabled}, [Is].EqualTo({False, False, False}))
-        Assert.That({USBDisk(1).DeviceID, FirmDrive, SDCardDrv}, [Is].EqualTo({"", "", ":"}))
+        Assert.That({USBDisk(1).DeviceID, FirmDrive, SDCardDrv}, [Is].EqualTo({"", "", ""}))
     End Sub
 
     <Test>
@@ -60,6 +64,47 @@ Public Class DeviceTests
         Assert.That(File.ReadAllBytes(Path.Combine(Device, "MUSIC", "Album", "a.mp3")), [Is].EqualTo(track))
         Assert.That(File.ReadAllBytes(Path.Combine(Device, "DAISY", "Bookshare", "Share", "chapter1.mp3")), [Is].EqualTo(chapter))
         Assert.That(File.Exists(Path.Combine(Device, "DAISY", "Bookshare", "Share", "book.opf")), [Is].True)
+        Assert.That(Dialog.rTransInfoCurrent.Text, [Is].EqualTo("Transfer ended. Files: 4, Transferred: 4"))
+    End Sub
+
+    <Test>
+    Public Sub SdCardKeepsItsNameWhenTheSystemCannotRenameIt()
+        Device = PlugDevice("0054,E,SENSE,1")
+        GetUSBHubDriveInfo(eData(7))
+        Dim labelDialog As ChangeLable = Global.SenseMaster.My.MyProject.Forms.ChangeLable
+
+        ' Renaming a volume is a Windows call that is not there under Mono, so it fails here.
+        Dim shown As List(Of String) = AnsweringMessageBoxes(Sub()
+                                                                 labelDialog.Show()
+                                                                 labelDialog.tSDLable.Text = "RENAMED"
+                                                                 labelDialog.bOK.PerformClick()
+                                                             End Sub)
+        labelDialog.Close()
+
+        Assert.That({SDCardNM, USBDisk(1).DeviceNM}, [Is].EqualTo({"SENSE", "SENSE"}))
+        Assert.That(shown, [Is].Empty, "no success is reported")
+    End Sub
+
+    <Test>
+    Public Sub EnterInTheDriveListDuringACopyStartsNoSecondTransfer()
+        Dim source As String = NewFolder()
+        WriteFile(Path.Combine(source, "song.mp3"), 300)
+        MakeBookZip(Path.Combine(source, "Share.zip"), BookMetadata("<dc:Identifier scheme=""BKSH"">bookshare-4</dc:Identifier>", "Shared Book"),
+                    New Dictionary(Of String, Byte()) From {{"a.mp3", New Byte(99) {}}, {"b.mp3", New Byte(99) {}}})
+        Device = PlugDevice("0054,E,SENSE,1")
+        SearchFolder(Window, source)
+        QueueRows(Window, "song.mp3", "Shared Book")
+        Dim enter As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler enter.Tick, Sub()
+                                   If Not (Dialog.Visible AndAlso WorkFlag AndAlso Not Dialog.bTransfer.Enabled) Then Exit Sub
+                                   enter.Stop()
+                                   GetType(Control).GetMethod("OnPreviewKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Dialog.DriveList, {New PreviewKeyDownEventArgs(Keys.Enter)})
+                               End Sub
+        enter.Start()
+
+        Transfer()
+
+        Assert.That(enter.Enabled, [Is].False, "Enter was pressed during the copy")
         Assert.That(Dialog.rTransInfoCurrent.Text, [Is].EqualTo("Transfer ended. Files: 4, Transferred: 4"))
     End Sub
 

@@ -24,6 +24,7 @@ Public Class FolderInfoTests
         FolderInfo.FileCount = 0 : FolderInfo.FoldCount = 0
         DetailFolderInfo1(Folder)
         Assert.That({FolderInfo.FileCount, FolderInfo.FoldCount}, [Is].EqualTo({4, 2}))
+        Assert.That(FolderInfo.FoldSize, [Is].EqualTo("4096"), "the size is the folder's own, subfolders included")
     End Sub
 
     <Test>
@@ -31,5 +32,10 @@ Public Class FolderInfoTests
         Assert.That(FileSizeIs(DetailFolderInfo(Folder)), [Is].EqualTo("4.0 KB"))
         Assert.That(FolderInfo.FileCount, [Is].EqualTo(2))
         Assert.That(FileSizeIs(3 * 1024 * 1024 + 512 * 1024), [Is].EqualTo("3.50 MB"))
+    End Sub
+
+    <Test>
+    Public Sub TimesAreWrittenAsHoursMinutesAndSeconds()
+        Assert.That({ConvertTime(3725), ConvertTime(42)}, [Is].EqualTo({"01:02:05", "00:00:42"}))
     End Sub
 End Class

@@ -23,6 +23,21 @@ Public Class SettingsTests
     End Sub
 
     <Test>
+    Public Sub TurningOffRememberDropsTheStoredPassword()
+        ShownMain()
+        eData(1) = "secret" : eData(2) = "-1" : CallMenu = False
+        Dim dialog As New BooksharePassword
+        dialog.Show()
+        Assert.That({dialog.tBookPswd.Text, CStr(dialog.cSavePass.Checked)}, [Is].EqualTo({"secret", "True"}))
+
+        dialog.cSavePass.Checked = False
+        dialog.bOk.PerformClick()
+
+        Assert.That({eData(1), eData(2)}, [Is].EqualTo({"", "0"}))
+        Assert.That(TmpZipPswd, [Is].EqualTo("secret"), "the password is still used this time")
+    End Sub
+
+    <Test>
     Public Sub WrongPasswordMessageIsTheOneTheUnzipCodeLooksFor()
         Dim zipPath As String = Path.Combine(NewFolder(), "locked.zip")
         MakeBookZip(zipPath, "x", New Dictionary(Of String, Byte()) From {{"a.mp3", New Byte(99) {}}}, "right")

@@ -89,12 +89,16 @@ Module TestSupport
         window.bAddRemoveQ.PerformClick()
     End Sub
 
-    ''' <summary>Answers every message box with OK while Work runs.</summary>
-    Sub AnsweringMessageBoxes(ByVal Work As Action)
+    ''' <summary>Answers every message box with OK while Work runs, and returns their texts.</summary>
+    Function AnsweringMessageBoxes(ByVal Work As Action) As List(Of String)
+        Dim texts As New List(Of String)
         Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If box.GetType().Name = "MessageBoxForm" Then box.Close()
+                                        If box.GetType().Name = "MessageBoxForm" AndAlso box.Visible Then
+                                            texts.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+                                            box.Close()
+                                        End If
                                     Next
                                 End Sub
         answer.Start()
@@ -103,7 +107,8 @@ Module TestSupport
         Finally
             answer.Stop()
         End Try
-    End Sub
+        Return texts
+    End Function
 
     ''' <summary>Describes the USB device stand-in and puts its drive folder in a new working folder.</summary>
     Function PlugDevice(ByVal Description As String) As String

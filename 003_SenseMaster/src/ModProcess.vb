@@ -13,10 +13,12 @@ Module ModProcess
         For Each ProcStart In ProcessList
             If ProcStart.MainWindowTitle = Main.Text Then
                 Cnt += 1
-                If KillFlag And ProcStart.Id = System.Diagnostics.Process.GetCurrentProcess().Id Then
-                    Self = ProcStart
-                ElseIf KillFlag Then
-                    ProcStart.Kill()
+                If KillFlag Then
+                    If ProcStart.Id = System.Diagnostics.Process.GetCurrentProcess().Id Then
+                        Self = ProcStart
+                    Else
+                        ProcStart.Kill()
+                    End If
                 End If
             End If
         Next

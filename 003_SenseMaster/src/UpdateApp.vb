@@ -153,11 +153,10 @@ Public Class UpdateApp
                 GBox1.Visible = False
                 If Not ZipSucc Then ErorFlag = True
 
-                If Not ErorFlag Then eData(8) = NewVerText ''AppVersion
-                If Not ErorFlag Then lState.Text = mData(33) 'Update finished.
-                Application.DoEvents()
-
                 If Not ErorFlag Then
+                    eData(8) = NewVerText ''AppVersion
+                    lState.Text = mData(33) 'Update finished.
+                    Application.DoEvents()
                     Timer1.Enabled = True
                 End If
             End If

@@ -29,28 +29,7 @@ namespace EXFOLDERVIEWLib
         private void Init()
         {
             IConnectionPoint pCP = null;
-            Guid guid;
-            // This byte array forms the GUID of the event interface whose connection point is
-            // looked up.
-            guid = new Guid(new byte[16]
-            {
-                217,
-                130,
-                187,
-                85,
-                235,
-                119,
-                248,
-                64,
-                188,
-                108,
-                107,
-                237,
-                207,
-                244,
-                19,
-                24
-            });
+            Guid guid = typeof(_IExFolderComboEvents).GUID;
             m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pCP);
             m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new ArrayList();

@@ -28,14 +28,12 @@ namespace EXFOLDERVIEWLib {
         /// </summary>
         private void Init() {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
-            // The GUID built from these bytes is the interface identifier handed to
-            // FindConnectionPoint; the bytes must stay exactly as they are.
-            System.Guid tmp = new System.Guid(new byte[] {101, 33, 135, 77, 247, 81, 152, 69, 181, 239, 224, 29, 69, 61, 199, 66});
+            System.Guid iid = typeof(_IExFolderViewEvents).GUID;
             // If the container has no connection point for that identifier, the failing HRESULT is
             // raised as an exception. m_ConnectionPoint then stays null, so the next add calls
             // Init again.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref iid, out pCP);
+            this.m_ConnectionPoint = pCP;
             // A new list starts with each new connection point, so cookies from an earlier,
             // released connection are never mixed with new ones.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();

@@ -235,9 +235,7 @@ namespace AxEXFOLDERVIEWLib
                 {
                     throw new AxHost.InvalidActiveXStateException("Appearance", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                // The cast keeps the public type as AppearanceEnum whatever the interface property
-                // returns.
-                return ((EXFOLDERVIEWLib.AppearanceEnum)(ocx.Appearance));
+                return ocx.Appearance;
             }
             set
             {
@@ -259,8 +257,7 @@ namespace AxEXFOLDERVIEWLib
                 {
                     throw new AxHost.InvalidActiveXStateException("BorderStyle", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                // The cast keeps the public type as BordersEnum.
-                return ((EXFOLDERVIEWLib.BordersEnum)(ocx.BorderStyle));
+                return ocx.BorderStyle;
             }
             set
             {
@@ -1015,7 +1012,7 @@ namespace AxEXFOLDERVIEWLib
                     {
                         // The IFontDisp from the control is turned into a System.Drawing.Font. The
                         // base font is used until the control can answer.
-                        return ((System.Drawing.Font)(GetFontFromIFont(ocx.Font)));
+                        return GetFontFromIFont(ocx.Font);
                     }
                 }
                 return base.Font;
@@ -1049,7 +1046,7 @@ namespace AxEXFOLDERVIEWLib
                     throw new AxHost.InvalidActiveXStateException("MouseIcon", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
                 // This converts the control's IPictureDisp to an Image for callers.
-                return ((System.Drawing.Image)(GetPictureFromIPicture(ocx.MouseIcon)));
+                return GetPictureFromIPicture(ocx.MouseIcon);
             }
             set
             {

@@ -6,7 +6,7 @@
 #    run/web, with http_proxy pointing the program's update hosts at it.
 set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
-dotnet build "$here/003_SenseMaster/src/SenseMaster.vbproj" -c Release -v q -nologo -clp:ErrorsOnly
+dotnet build "$here/SenseMaster/src/SenseMaster.vbproj" -c Release -v q -nologo -clp:ErrorsOnly
 mkdir -p "$here/run/web"
 cd "$here/run"
 export SENSEMASTER_USB_DEVICE="${SENSEMASTER_USB_DEVICE-0054,E,BOOKSENSE,1}"
@@ -18,7 +18,7 @@ python3 "$here/stubs/webserver.py" "$here/run/web" "$port" &
 server=$!
 trap 'kill $server' EXIT
 export http_proxy="http://127.0.0.1:$port" MONO_IOMAP=all
-mono "$here/003_SenseMaster/src/bin/Release/net48/SenseMaster.exe"
+mono "$here/SenseMaster/src/bin/Release/net48/SenseMaster.exe"
 # After a program update, SenseMasterRestart.EXE starts SenseMaster again: the web server stays up
 # until that copy has ended too.
 while pgrep -f 'SenseMaster(Restart)?\.(exe|EXE)' > /dev/null; do sleep 1; done

@@ -34,7 +34,7 @@ Public Class UsbDevices
                 ' FreeSpace and TotalSpace are in megabytes here; a TotalSpace of 2048 shows as
                 ' 2.00 GB.
                 s2 = s2 & vbCr & "   " & USBDisk(i).DeviceID & " : " & s1 & _
-                    " " & Module2.FileSizeIs(USBDisk(i).FreeSpace * 1024 * 1024) & " of " & Format(USBDisk(i).TotalSpace / 1024, "#,##0.00") & " GB " & My.Resources.SenseMaster.COMMON_AVAILABLE
+                    " " & ModCommon.FileSizeIs(USBDisk(i).FreeSpace * 1024 * 1024) & " of " & Format(USBDisk(i).TotalSpace / 1024, "#,##0.00") & " GB " & My.Resources.SenseMaster.COMMON_AVAILABLE
             End If
         Next i
 

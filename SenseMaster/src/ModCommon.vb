@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Module Module2
+Module ModCommon
 
 	Public Declare Function InternetGetConnectedState Lib "wininet" (ByRef dwFlags As Integer, ByVal dwReserved As Integer) As Integer
 	Public FileList As FileInfoList

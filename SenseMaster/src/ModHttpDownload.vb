@@ -2,7 +2,7 @@ Imports System
 Imports System.IO
 Imports System.Net
 
-Module ModHttpDownload1
+Module ModHttpDownload
    Private Declare Function InternetOpen Lib "wininet.dll" Alias "InternetOpenA" _
                             (ByVal sAgent As String, _
                              ByVal lAccessType As Integer, _

@@ -1,7 +1,7 @@
 Imports env = SenseMaster.ModEnvInfo
 
 
-Module ModMain01
+Module ModMain
 
 
     ''' <summary>

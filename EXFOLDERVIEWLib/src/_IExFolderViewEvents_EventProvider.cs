@@ -1328,7 +1328,7 @@ namespace EXFOLDERVIEWLib {
         ///Called to release resources
         ///</summary>
         ///<remarks>
-        ///Idisposable Implementation
+        ///IDisposable Implementation
         ///</remarks>
         public void Dispose() {
             // Finalize is called directly here, and SuppressFinalize follows so the garbage

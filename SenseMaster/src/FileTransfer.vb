@@ -97,7 +97,7 @@ Public Class FileTransfer
             Application.DoEvents()
 
             WorkFlag = True
-            ErorFlag = False
+            ErrorFlag = False
 
             Call WorkIn(Me)
 
@@ -114,8 +114,8 @@ Public Class FileTransfer
 
             Call WorkOut(Me)
 
-            ' ErorFlag set during the copy skips the completed state and the tray notice.
-            If ErorFlag Then
+            ' ErrorFlag set during the copy skips the completed state and the tray notice.
+            If ErrorFlag Then
                 Call WorkOut(Me)
                 bClose.Enabled = True
                 WorkFlag = False

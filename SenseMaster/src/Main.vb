@@ -70,7 +70,7 @@ Public Class Main
             SetEnvInfoApp()
             GetAppVersion()
             If interConnIs AndAlso GetNeedUpdate() Then
-                autoDown = True
+                AutoDown = True
                 ShowUpdateApp()
             End If
         End If
@@ -146,8 +146,8 @@ Public Class Main
 
     Private Sub mSDLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mSDLabel.Click
         GetUSBHubDriveInfo(eData(7))
-        ChangeLable.ShowDialog()
-        ChangeLable.Dispose()
+        ChangeLabel.ShowDialog()
+        ChangeLabel.Dispose()
     End Sub
 
     Private Sub mStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mStatus.Click

@@ -62,7 +62,7 @@ Public Class MainSearch
       Dim sFolder As String = My.Forms.Main.sFolder.Text
 
       'Initialize Folder State Info.
-      SetRetreiveBar(sFolder)
+      SetRetrieveBar(sFolder)
       Application.DoEvents()
 
       'Initialize File Count
@@ -85,7 +85,7 @@ Public Class MainSearch
 
   End Sub
 
-  Private Sub SetRetreiveBar(ByVal sFolder As String)
+  Private Sub SetRetrieveBar(ByVal sFolder As String)
 
     FolderInfo.FileCount = 0
     FolderInfo.FoldCount = 0

@@ -114,7 +114,7 @@ Module ModCommon
 		Dim lFilSize As Long
         Dim fso As New Scripting.FileSystemObject
         Dim foSub As Scripting.Folder
-        Dim chIld As Scripting.Folder
+        Dim child As Scripting.Folder
 		
 		On Error Resume Next
 		foSub = fso.GetFolder(FolderNM)
@@ -134,15 +134,15 @@ Module ModCommon
 		
 		If eData(11) <> "0" Then
 			If foSub.SubFolders.Count > 0 Then
-				For Each chIld In foSub.SubFolders
+				For Each child In foSub.SubFolders
 					If WorkFlag = False Then
                         foSub = Nothing
                         fso = Nothing
 						Exit Function
 					End If
 					FolderInfo.FoldCount = FolderInfo.FoldCount + 1
-					lFilSize = lFilSize + DetailFolderInfo1((chIld.Path))
-				Next chIld
+					lFilSize = lFilSize + DetailFolderInfo1((child.Path))
+				Next child
 			End If
 		End If
 		
@@ -184,34 +184,34 @@ Module ModCommon
     End Sub
 	
 	Public Function FileSizeIs(ByRef fsize As Double) As String
-		Dim fUint As String
+		Dim fUnit As String
 		
-        fUint = "Byte"
+        fUnit = "Byte"
 		
 		If fsize > 1024 Then
-            fUint = "KB"
+            fUnit = "KB"
 			fsize = fsize / 1024
 			If fsize > 1024 Then
-                fUint = "MB"
+                fUnit = "MB"
 				fsize = fsize / 1024
 			End If
 			If fsize > 1024 Then
-                fUint = "GB"
+                fUnit = "GB"
 				fsize = fsize / 1024
 			End If
 		End If
 		
 		fsize = System.Math.Round(fsize, 2)
 		
-		Select Case fUint
+		Select Case fUnit
             Case "Byte"
-                    fUint = fsize.ToString("#,##0") & " " & fUint
+                    fUnit = fsize.ToString("#,##0") & " " & fUnit
             Case "KB"
-                    fUint = fsize.ToString("#,##0.0") & " " & fUint
+                    fUnit = fsize.ToString("#,##0.0") & " " & fUnit
 			Case Else
-                    fUint = fsize.ToString("#,##0.00") & " " & fUint
+                    fUnit = fsize.ToString("#,##0.00") & " " & fUnit
         End Select
-        FileSizeIs = fUint
+        FileSizeIs = fUnit
 	End Function
 	
 	Public Function ConvertTime(ByVal TheTime As Single) As String

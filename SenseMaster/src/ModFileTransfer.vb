@@ -97,7 +97,7 @@ Module ModFileTransfer
 
             System.Threading.Thread.Sleep(25)
 
-            Do Until ZIpWork <> "S"
+            Do Until ZipWork <> "S"
                System.Windows.Forms.Application.DoEvents()
             Loop
             FolderInfo.FoldSize = 0

@@ -68,7 +68,7 @@ Module ModHttpDownload
       Return page
    End Function
 
-   Public Function GetVersionInnfo(ByVal url As String, ByVal DownFlag As Boolean, Optional ByVal iCheck As Boolean = True) As String
+   Public Function GetVersionInfo(ByVal url As String, ByVal DownFlag As Boolean, Optional ByVal iCheck As Boolean = True) As String
       Try
 
          DownloadFileSize = 0
@@ -98,7 +98,7 @@ Module ModHttpDownload
 
    Public Function GetDownloadFile(ByVal url As String, ByVal LocDownloadFile As String) As Boolean
       Try
-         ErorFlag = False
+         ErrorFlag = False
          WorkFlag = True
          ' Mono's runtime can't build the progress dialog (it throws), so it is shown on .NET only.
          My.Computer.Network.DownloadFile(url, LocDownloadFile, "", "", Type.GetType("Mono.Runtime") Is Nothing, 10000, True)
@@ -107,7 +107,7 @@ Module ModHttpDownload
          End If
       Catch ex As System.Exception
          WorkFlag = False
-         ErorFlag = True
+         ErrorFlag = True
          System.Windows.Forms.MessageBox.Show(ex.Message)
          Return False
       End Try

@@ -122,9 +122,9 @@ Module ModMain
                 ExtMode = "L"
                 ExtractZipFile(TempFile, FileIs.Path, pBar2, sText2)
                 System.Threading.Thread.Sleep(25)
-                ' The scan resumes only after ZIpWork is no longer "S". DoEvents keeps the window
+                ' The scan resumes only after ZipWork is no longer "S". DoEvents keeps the window
                 ' responsive while the extraction runs.
-                Do While ZIpWork = "S"
+                Do While ZipWork = "S"
                     Application.DoEvents()
                 Loop
                 Application.DoEvents()

@@ -23,7 +23,7 @@ Module ModPubVariable
     Public EscDownload As Boolean
     Public EscExtract As Boolean
     Public WorkFlag As Boolean
-    Public ErorFlag As Boolean
+    Public ErrorFlag As Boolean
     Public lCount(2) As ListCount
     Public FailList(100) As String
     Public AutoUpdate As Boolean

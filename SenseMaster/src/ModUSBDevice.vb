@@ -216,11 +216,11 @@ Module ModUSBDevice
         Next
         ' A matched slot with no letter would yield just ":", so a length over 1 requires a real drive letter.
         If SDCardDrv.Length > 1 Then
-            ChangeLable.bOK.Enabled = True
+            ChangeLabel.bOK.Enabled = True
             Application.DoEvents()
             Return True
         Else
-            ChangeLable.bOK.Enabled = False
+            ChangeLabel.bOK.Enabled = False
             Application.DoEvents()
             Return False
         End If

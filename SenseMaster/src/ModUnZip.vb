@@ -20,15 +20,15 @@ Module ModUnZip
     Public ZipJobFlag As Boolean
     Public gExtFolder As String
     Public gZipFileNM As String
-    Public ZIpWork As String
+    Public ZipWork As String
     Public ZipSucc As Boolean
     Public UnZipPBar As ProgressBar
     Public UnZipText As RichTextBox
     Public UnZcnt As Int32
 
     ''' <summary>
-    ''' This returns as soon as the worker starts, and completion is signalled by ZIpWork becoming
-    ''' "E". A missing or empty file name fails File.Exists, shows the message, and leaves ZIpWork
+    ''' This returns as soon as the worker starts, and completion is signalled by ZipWork becoming
+    ''' "E". A missing or empty file name fails File.Exists, shows the message, and leaves ZipWork
     ''' as "".
     ''' </summary>
     Public Sub ExtractZipFile(ByVal ExtFolder As String, ByVal ZipFileNM As String, ByVal ZipPBar As ProgressBar, ByVal ZipText As RichTextBox)
@@ -36,7 +36,7 @@ Module ModUnZip
             UnZipPBar = ZipPBar
             UnZipText = ZipText
             WorkFlag = True
-            ZIpWork = ""
+            ZipWork = ""
             UnZcnt = 0
             If IO.File.Exists(ZipFileNM) = False Then
                 MessageBox.Show("That file does not exist", "Cannot Unzip", MessageBoxButtons.OK)
@@ -49,7 +49,7 @@ Module ModUnZip
                     System.IO.Directory.CreateDirectory(ExtFolder)
                 End If
                 ' "S" marks a running job. ResetUI sets "E" when it ends.
-                ZIpWork = "S"
+                ZipWork = "S"
                 nFilesCompleted = 0
                 _operationCanceled = False
                 KickoffExtract(ExtFolder, ZipFileNM, ZipPBar, ZipText)
@@ -139,21 +139,21 @@ Module ModUnZip
                     Continue Do
                 ElseIf exp1.Message = mData(50) Then
                     Dim PswdDialog As DialogResult
-                    Dim DoREextr As Boolean
+                    Dim DoReExtract As Boolean
                     ' After a stored password has failed, the user confirms before being asked
                     ' again. With no password stored, the prompt opens directly.
                     If TmpZipPswd <> "" Then
                         PswdDialog = MessageBox.Show(exp1.Message & mData(51), _
                                                      "Password Error", MessageBoxButtons.OKCancel)
                         If PswdDialog = Windows.Forms.DialogResult.OK Then
-                            DoREextr = True
+                            DoReExtract = True
                         Else
-                            DoREextr = False
+                            DoReExtract = False
                         End If
                     Else
-                        DoREextr = True
+                        DoReExtract = True
                     End If
-                    If DoREextr Then
+                    If DoReExtract Then
                         CallMenu = False
                         Dim PassFrm As New BooksharePassword
                         PassFrm.ShowDialog()
@@ -178,7 +178,7 @@ Module ModUnZip
                 Else
                     ' Any other error marks failure and leaves the loop, so ResetUI still runs.
                     ZipSucc = False
-                    ZIpWork = "E"
+                    ZipWork = "E"
                     ZipPass = False
                 End If
             End Try
@@ -220,7 +220,7 @@ Module ModUnZip
         If FileTransfer.bCancel.InvokeRequired Then
             FileTransfer.bCancel.Invoke(New Action(AddressOf ResetUI))
         End If
-        ZIpWork = "E"
+        ZipWork = "E"
         Application.DoEvents()
     End Sub
     Private Sub SetProgressBarMax(ByVal n As Int32)

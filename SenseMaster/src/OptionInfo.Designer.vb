@@ -30,7 +30,7 @@ Partial Class OptionInfo
     Me.cUpdate = New System.Windows.Forms.CheckBox()
     Me.bOK = New System.Windows.Forms.Button()
     Me.bCancel = New System.Windows.Forms.Button()
-    Me.cSerchsubD = New System.Windows.Forms.CheckBox()
+    Me.cSearchSubD = New System.Windows.Forms.CheckBox()
     Me.SuspendLayout()
     '
     'Label1
@@ -101,15 +101,15 @@ Partial Class OptionInfo
     Me.bCancel.Text = "&Cancel"
     Me.bCancel.UseVisualStyleBackColor = True
     '
-    'cSerchsubD
+    'cSearchSubD
     '
-    Me.cSerchsubD.AutoSize = True
-    Me.cSerchsubD.Location = New System.Drawing.Point(12, 131)
-    Me.cSerchsubD.Name = "cSerchsubD"
-    Me.cSerchsubD.Size = New System.Drawing.Size(155, 20)
-    Me.cSerchsubD.TabIndex = 4
-    Me.cSerchsubD.Text = "&Searching Subdirectory"
-    Me.cSerchsubD.UseVisualStyleBackColor = True
+    Me.cSearchSubD.AutoSize = True
+    Me.cSearchSubD.Location = New System.Drawing.Point(12, 131)
+    Me.cSearchSubD.Name = "cSearchSubD"
+    Me.cSearchSubD.Size = New System.Drawing.Size(155, 20)
+    Me.cSearchSubD.TabIndex = 4
+    Me.cSearchSubD.Text = "&Searching Subdirectory"
+    Me.cSearchSubD.UseVisualStyleBackColor = True
     '
     'OptionInfo
     '
@@ -117,7 +117,7 @@ Partial Class OptionInfo
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
     Me.CancelButton = Me.bCancel
     Me.ClientSize = New System.Drawing.Size(474, 199)
-    Me.Controls.Add(Me.cSerchsubD)
+    Me.Controls.Add(Me.cSearchSubD)
     Me.Controls.Add(Me.bCancel)
     Me.Controls.Add(Me.bOK)
     Me.Controls.Add(Me.cUpdate)
@@ -145,5 +145,5 @@ Partial Class OptionInfo
   Friend WithEvents cUpdate As System.Windows.Forms.CheckBox
   Friend WithEvents bOK As System.Windows.Forms.Button
   Friend WithEvents bCancel As System.Windows.Forms.Button
-  Friend WithEvents cSerchsubD As System.Windows.Forms.CheckBox
+  Friend WithEvents cSearchSubD As System.Windows.Forms.CheckBox
 End Class

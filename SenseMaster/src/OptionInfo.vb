@@ -25,14 +25,14 @@ Public Class OptionInfo
     ' checked, and text that is neither numeric nor True/False throws.
     cRemember.Checked = eData(4)
     cUpdate.Checked = eData(5)
-    cSerchsubD.Checked = eData(11)
+    cSearchSubD.Checked = eData(11)
 
-    'Diff. Resouce Reference
+    'Diff. Resource Reference
     Me.Text = My.Resources.SenseMaster.OPTIONS_DIALOG
     Label1.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_DEFAULT_LABEL
     cRemember.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_REMEMBER
     cUpdate.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_UPDATE
-    cSerchsubD.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_SUB
+    cSearchSubD.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_SUB
     bOK.Text = My.Resources.SenseMaster.COMMON_OK
     bCancel.Text = My.Resources.SenseMaster.COMMON_CANCEL
     bBrowser.Text = My.Resources.SenseMaster.OPTIONS_DIALOG_BROWSER
@@ -63,7 +63,7 @@ Public Class OptionInfo
       eData(5) = "0"
     End If
 
-    If cSerchsubD.Checked Then
+    If cSearchSubD.Checked Then
       eData(11) = "-1"
     Else
       eData(11) = "0"
@@ -94,7 +94,7 @@ Public Class OptionInfo
     End If
   End Sub
 
-  Private Sub cSerchsubD_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cSerchsubD.KeyDown
+  Private Sub cSearchSubD_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cSearchSubD.KeyDown
     If e.KeyCode = Keys.Enter Then
       bOK_Click(sender, e)
     End If

@@ -48,7 +48,7 @@ Public Class UpdateApp
             lCurVersion.Text = FileVersionIs(eData(8))
 
             If CheckInternet() = False Then
-                autoDown = False
+                AutoDown = False
                 bDownload.Enabled = False
                 Application.DoEvents()
                 MessageBox.Show(mData(1), Me.Text) 'No internet connection
@@ -56,7 +56,7 @@ Public Class UpdateApp
                 Me.Close()
                 Exit Sub
             Else
-                If Not autoDown Then
+                If Not AutoDown Then
                     GetAppVersion()
                     lLasVersion.Text = FileVersionIs(NewVerText)
                 End If
@@ -65,14 +65,14 @@ Public Class UpdateApp
 
 
             If Not interConnIs Then
-                autoDown = False
+                AutoDown = False
                 WorkOut(Me)
                 Me.Close()
                 Exit Sub
             Else
                 Me.Show()
                 Application.DoEvents()
-                If autoDown Then
+                If AutoDown Then
                     bDownload_Click(sender, e)
                 Else
                     If Not GetNeedUpdate() Then
@@ -82,7 +82,7 @@ Public Class UpdateApp
                         Exit Sub
                     End If
                 End If
-                autoDown = False
+                AutoDown = False
                 WorkFlag = False
                 bDownload.Focus()
             End If
@@ -100,7 +100,7 @@ Public Class UpdateApp
         Dim n As Integer
         Dim msgtext As String
         Try
-            If Not autoDown Then
+            If Not AutoDown Then
                 lState.Text = My.Resources.SenseMaster.DOWNLOAD_BOOKSENSEMASTER_FIRMWARE_CHECK
                 Application.DoEvents()
                 If Not CheckInternet() Then
@@ -109,7 +109,7 @@ Public Class UpdateApp
                 End If
             End If
             lState.Text = ""
-            ErorFlag = False
+            ErrorFlag = False
             WorkFlag = True
             EscDownload = False
             EscExtract = False
@@ -120,8 +120,8 @@ Public Class UpdateApp
             DownloadFile = HttpServer & "/Upgrade/SenseMaster/" & NewVerText
             LocDownFile = LocFolder & IO.Path.GetFileName(Replace(NewVerText, "\", "/"))
             IO.File.Delete(LocDownFile)
-            msgtext = GetVersionInnfo(DownloadFile, False, True)
-            If msgtext = "" And DownloadFileSize = 0 And Not autoDown Then
+            msgtext = GetVersionInfo(DownloadFile, False, True)
+            If msgtext = "" And DownloadFileSize = 0 And Not AutoDown Then
                 bDownload.Enabled = True
                 WorkFlag = False
                 Exit Sub
@@ -147,13 +147,13 @@ Public Class UpdateApp
                 ExtractZipFile(ZipFolder, LocDownFile, PBar1, rStatus)
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(n)
-                Do While ZIpWork = "S"
+                Do While ZipWork = "S"
                     Application.DoEvents()
                 Loop
                 GBox1.Visible = False
-                If Not ZipSucc Then ErorFlag = True
+                If Not ZipSucc Then ErrorFlag = True
 
-                If Not ErorFlag Then
+                If Not ErrorFlag Then
                     eData(8) = NewVerText ''AppVersion
                     lState.Text = mData(33) 'Update finished.
                     Application.DoEvents()
@@ -161,7 +161,7 @@ Public Class UpdateApp
                 End If
             End If
 
-            If ErorFlag Then
+            If ErrorFlag Then
                 Close()
             Else
                 bDownload.Enabled = True

@@ -44,7 +44,7 @@ Public Class UpdateFirm
         FileZipFolder = ZipFolder
         cModelList.Focus()
 
-        '################################# Labeling control paramters ############################
+        '################################# Labeling control parameters ############################
         Text = My.Resources.SenseMaster.DOWNLOAD_BOOKSENSE_FIRMWARE
         Label2.Text = My.Resources.SenseMaster.DOWNLOAD_BOOKSENSE_FIRMWARE_MODEL
         Label3.Text = My.Resources.SenseMaster.DOWNLOAD_BOOKSENSE_FIRMWARE_LATEST_VERSION
@@ -56,7 +56,7 @@ Public Class UpdateFirm
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    '###################################### Assign corrcted Http.txt file and env information  #########################
+    '###################################### Assign corrected Http.txt file and env information  #########################
     Private Sub SetEnvInfo()
         PBar1.Value = 0
         PBar2.Value = 0
@@ -102,7 +102,7 @@ Public Class UpdateFirm
 
     '################ Get Version details ###################################
     Private Sub VersionInfo()
-        NewVerText = GetVersionInnfo(HttpServer & RemTxt, True, False)
+        NewVerText = GetVersionInfo(HttpServer & RemTxt, True, False)
         If NewVerText = "" And DownloadFileSize = 0 Then
             interConnIs = False
         Else
@@ -141,7 +141,7 @@ Public Class UpdateFirm
             End If
             LocDownFile = LocFolder & SI.Path.GetFileName(Replace(NewVerText, "\", "/"))
             SI.File.Delete(LocDownFile)
-            Dim ReceiveStr As String = GetVersionInnfo(DownloadFile, False, True)
+            Dim ReceiveStr As String = GetVersionInfo(DownloadFile, False, True)
             If ReceiveStr = "" And DownloadFileSize = 0 Then
                 interConnIs = False
                 fUpdateF = "N"
@@ -207,12 +207,12 @@ Public Class UpdateFirm
             DeleteFolder(ZipFolder, True)
 
             ExtMode = "E"
-            ZIpWork = "S"
+            ZipWork = "S"
             If EscExtract = False Then ExtractZipFile(ZipFolder, LocDownFile, PBar1, rStatus)
             System.Windows.Forms.Application.DoEvents()
             System.Threading.Thread.Sleep(m_interval)
 
-            While ZIpWork = "S"
+            While ZipWork = "S"
                 System.Windows.Forms.Application.DoEvents()
             End While
 
@@ -225,7 +225,7 @@ Public Class UpdateFirm
             PBar1.Visible = True
             PBar2.Visible = True
             SubFolder = ""
-            If EscTransfer = False AndAlso TransfertoDevce(ZipFolder) > 0 Then WorkFlag = False
+            If EscTransfer = False AndAlso TransferToDevice(ZipFolder) > 0 Then WorkFlag = False
             fUpdateF = "N"
             WorkOut(Me)
             If ZipPass = True Then
@@ -242,7 +242,7 @@ Public Class UpdateFirm
         End Try
     End Sub
 
-    Private Function TransfertoDevce(ByVal SelFolder As String) As Integer
+    Private Function TransferToDevice(ByVal SelFolder As String) As Integer
         Dim Result As Integer
         Dim fso As Scripting.FileSystemObject
         fso = New Scripting.FileSystemObject
@@ -263,7 +263,7 @@ Public Class UpdateFirm
                 For Each SelSubFolder In fld.SubFolders
                     If (fUpdateF = "N") Or (EscTransfer = True) Then Exit For
                     SubFolder = Mid(SelSubFolder.Path, Len(ZipFolder) + 2) & "\"
-                    Result = Result + TransfertoDevce(SelSubFolder.Path)
+                    Result = Result + TransferToDevice(SelSubFolder.Path)
                     fUpdateF = "T"
                 Next
             End If
@@ -286,9 +286,9 @@ Public Class UpdateFirm
         If cModelList.Text Like "*DS*" Then ModelNM = "DS"
         For i As Integer = 0 To UBound(nText)
             If ModelNM = "NA" And nText(i) Like "*XT*" Then
-                '"Not Suitible"
+                '"Not suitable"
             ElseIf ModelNM = "NA" And nText(i) Like "*DS*" Then
-                '"Not Suitible"
+                '"Not suitable"
             ElseIf ModelNM = "NA" Then
                 NewVerText = nText(i)
                 Exit For

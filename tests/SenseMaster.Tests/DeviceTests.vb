@@ -71,12 +71,12 @@ Public Class DeviceTests
     Public Sub SdCardKeepsItsNameWhenTheSystemCannotRenameIt()
         Device = PlugDevice("0054,E,SENSE,1")
         GetUSBHubDriveInfo(eData(7))
-        Dim labelDialog As ChangeLable = Global.SenseMaster.My.MyProject.Forms.ChangeLable
+        Dim labelDialog As ChangeLabel = Global.SenseMaster.My.MyProject.Forms.ChangeLabel
 
         ' Renaming a volume is a Windows call that is not there under Mono, so it fails here.
         Dim shown As List(Of String) = AnsweringMessageBoxes(Sub()
                                                                  labelDialog.Show()
-                                                                 labelDialog.tSDLable.Text = "RENAMED"
+                                                                 labelDialog.tSDLabel.Text = "RENAMED"
                                                                  labelDialog.bOK.PerformClick()
                                                              End Sub)
         labelDialog.Close()

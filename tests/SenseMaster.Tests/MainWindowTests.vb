@@ -86,7 +86,7 @@ Public Class MainWindowTests
         options.sFolder.Text = Folder
         options.cRemember.Checked = True
         options.cUpdate.Checked = True
-        options.cSerchsubD.Checked = False
+        options.cSearchSubD.Checked = False
         options.bOK.PerformClick()
         eData(1) = "secret" : eData(2) = "-1" : eData(6) = "E" : eData(7) = "0055"
         eData(8) = "SenseMaster_1.0.zip" : eData(9) = "BSXT_1.0.zip" : eData(10) = "BS_1.0.zip" : eData(12) = "BSDS_1.0.zip"

@@ -143,7 +143,7 @@ Public Class UpdateTests
         ShownMain()
         For attempt As Integer = 1 To 3
             Assert.That(CheckInternet(), [Is].True)
-            Assert.That(GetVersionInnfo("http://www.updates.example/Upgrade/SenseMaster/CompanionUpgrade.txt", False, False), [Is].Empty)
+            Assert.That(GetVersionInfo("http://www.updates.example/Upgrade/SenseMaster/CompanionUpgrade.txt", False, False), [Is].Empty)
             Assert.That(DownloadFileSize, [Is].EqualTo("SenseMaster_2.0.zip".Length))
         Next
     End Sub

@@ -1,25 +1,25 @@
 Option Strict Off
 
-Public Class ChangeLable
+Public Class ChangeLabel
 
     ''' <summary>
     ''' The ANSI entry point is used, so the label is passed as an ANSI string.
     ''' </summary>
     Private Declare Function SetVolumeLabel Lib "kernel32" Alias "SetVolumeLabelA" (ByVal lpRootPathName As String, ByVal lpVolumeName As String) As Integer
 
-    Private Sub ChangeLable_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ChangeLabel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.KeyPreview = True
 
         ' Setting both limits to the current size stops the user resizing the dialog.
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size
-        tSDLable.Text = SDCardNM
+        tSDLabel.Text = SDCardNM
         Label1.Text = My.Resources.SenseMaster.CHANGE_SD_DIALOG_LABEL
         bOK.Text = My.Resources.SenseMaster.COMMON_OK
         bClose.Text = My.Resources.SenseMaster.COMMON_CANCEL
         Me.Text = My.Resources.SenseMaster.CHANGE_SD_DIALOG
-        tSDLable.Focus()
+        tSDLabel.Focus()
         System.Windows.Forms.Application.DoEvents()
 
     End Sub
@@ -39,8 +39,8 @@ Public Class ChangeLable
 
             Application.DoEvents()
 
-            If ChangeVolumeLabel(SDCardDrv, tSDLable.Text) = True Then
-                SDCardNM = tSDLable.Text
+            If ChangeVolumeLabel(SDCardDrv, tSDLabel.Text) = True Then
+                SDCardNM = tSDLabel.Text
                 For i = 1 To 10
                     ' Only the first character of SDCardDrv is compared, so DeviceID must hold a
                     ' bare drive letter; only entries 1 to 10 are searched, and if none match, the
@@ -71,11 +71,11 @@ Public Class ChangeLable
 
     End Function
 
-    Private Sub tSDLable_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tSDLable.KeyDown
+    Private Sub tSDLabel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tSDLabel.KeyDown
 
         ' Ctrl+Z restores the name the dialog opened with.
         If e.Control And e.KeyCode = Keys.Z Then
-            tSDLable.Text = SDCardNM
+            tSDLabel.Text = SDCardNM
         End If
 
         ' Enter runs the same path as the OK button.

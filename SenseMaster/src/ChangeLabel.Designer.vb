@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ChangeLable
+Partial Class ChangeLabel
     Inherits System.Windows.Forms.Form
 
     'Form 重写 Dispose，以清理组件列表。
@@ -22,11 +22,11 @@ Partial Class ChangeLable
     '不要使用代码编辑器修改它。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ChangeLable))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ChangeLabel))
         Me.Label1 = New System.Windows.Forms.Label
         Me.bOK = New System.Windows.Forms.Button
         Me.bClose = New System.Windows.Forms.Button
-        Me.tSDLable = New System.Windows.Forms.TextBox
+        Me.tSDLabel = New System.Windows.Forms.TextBox
         Me.SuspendLayout()
         '
         'Label1
@@ -59,21 +59,21 @@ Partial Class ChangeLable
         Me.bClose.Text = "&Cancel"
         Me.bClose.UseVisualStyleBackColor = True
         '
-        'tSDLable
+        'tSDLabel
         '
-        Me.tSDLable.Location = New System.Drawing.Point(91, 9)
-        Me.tSDLable.MaxLength = 11
-        Me.tSDLable.Name = "tSDLable"
-        Me.tSDLable.Size = New System.Drawing.Size(133, 24)
-        Me.tSDLable.TabIndex = 0
+        Me.tSDLabel.Location = New System.Drawing.Point(91, 9)
+        Me.tSDLabel.MaxLength = 11
+        Me.tSDLabel.Name = "tSDLabel"
+        Me.tSDLabel.Size = New System.Drawing.Size(133, 24)
+        Me.tSDLabel.TabIndex = 0
         '
-        'ChangeLable
+        'ChangeLabel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.bClose
         Me.ClientSize = New System.Drawing.Size(236, 82)
-        Me.Controls.Add(Me.tSDLable)
+        Me.Controls.Add(Me.tSDLabel)
         Me.Controls.Add(Me.bClose)
         Me.Controls.Add(Me.bOK)
         Me.Controls.Add(Me.Label1)
@@ -83,7 +83,7 @@ Partial Class ChangeLable
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "ChangeLable"
+        Me.Name = "ChangeLabel"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Change SD card label"
         Me.ResumeLayout(False)
@@ -93,5 +93,5 @@ Partial Class ChangeLable
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents bOK As System.Windows.Forms.Button
     Friend WithEvents bClose As System.Windows.Forms.Button
-    Friend WithEvents tSDLable As System.Windows.Forms.TextBox
+    Friend WithEvents tSDLabel As System.Windows.Forms.TextBox
 End Class

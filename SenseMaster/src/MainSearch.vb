@@ -94,7 +94,7 @@ Public Class MainSearch
     rSearch.Text = mData(52)
     Application.DoEvents()
 
-    Call DetailFolderInfo1(sFolder)
+    Call DetailFolderTreeInfo(sFolder)
     PBar1.Style = System.Windows.Forms.ProgressBarStyle.Blocks
     Application.DoEvents()
 

@@ -194,16 +194,16 @@ Module ModCategory
                 If IsAudible Then
                     SubNM = "Audible"
                 Else
-                    Dim Ifder As Integer
-                    Ifder = GetFolderCategoryAudioDocument(fName)
+                    Dim ContentKind As Integer
+                    ContentKind = GetFolderCategoryAudioDocument(fName)
 
-                    ' When Ifder is 0, SubNM is not assigned here, so the result is whatever the
-                    ' helper calls left in it.
-                    If Ifder = 1 Then
+                    ' When ContentKind is 0, SubNM is not assigned here, so the result is whatever
+                    ' the helper calls left in it.
+                    If ContentKind = 1 Then
                         SubNM = "Audio"
-                    ElseIf Ifder = 2 Then
+                    ElseIf ContentKind = 2 Then
                         SubNM = "Document"
-                    ElseIf Ifder = 3 Then
+                    ElseIf ContentKind = 3 Then
                         SubNM = "Audio&Document"
                     End If
                 End If
@@ -275,14 +275,14 @@ L1:
         TitleNM = ""
         crfolder = fsoId.GetFolder(FldName)
 
-        Dim newFile As String
+        Dim FileExt As String
         Dim ByteData As Byte()
 
         For Each cur_file In crfolder.Files
             If UCase(cur_file.Name) Like "*.OPF" Or _
                 UCase(cur_file.Name) Like "NCC.HTM" Or _
                 UCase(cur_file.Name) Like "NCC.HTML" Then
-                newFile = UCase(ExtName(cur_file.Name, "."))
+                FileExt = UCase(ExtName(cur_file.Name, "."))
                 FileString = ""
                 FileNumber = FreeFile()
                 ByteData = My.Computer.FileSystem.ReadAllBytes(cur_file.Path)
@@ -304,9 +304,9 @@ L1:
                     End If
                 End If
 
-                GetSubjectName(newFile)
+                GetSubjectName(FileExt)
                 Application.DoEvents()
-                GetTitleName(newFile)
+                GetTitleName(FileExt)
                 Application.DoEvents()
 
                 ' Without both values, the next metadata file is tried and overwrites SubNM and
@@ -341,14 +341,14 @@ L1:
         TitleNM = ""
         crfolder = fsoId.GetFolder(FldName)
 
-        Dim newFile As String
+        Dim FileExt As String
         Dim ByteData As Byte()
 
         For Each cur_file In crfolder.Files
             If UCase(cur_file.Name) Like "*.OPF" Or _
                 UCase(cur_file.Name) Like "NCC.HTM" Or _
                 UCase(cur_file.Name) Like "NCC.HTML" Then
-                newFile = UCase(ExtName(cur_file.Name, "."))
+                FileExt = UCase(ExtName(cur_file.Name, "."))
                 FileString = ""
                 FileNumber = FreeFile()
                 ByteData = My.Computer.FileSystem.ReadAllBytes(cur_file.Path)
@@ -365,9 +365,9 @@ L1:
                 End If
 
 
-                GetSubjectName(newFile)
+                GetSubjectName(FileExt)
                 Application.DoEvents()
-                GetTitleName(newFile)
+                GetTitleName(FileExt)
                 Application.DoEvents()
 
                 If SubNM <> "" And TitleNM <> "" Then
@@ -388,11 +388,11 @@ L1:
     ''' otherwise. A folder with no counted files and no subfolders gives False.
     ''' </summary>
     Function GetFolderCategoryAudioOnly(ByVal FldName As String) As Boolean
-        Dim newFile As String
+        Dim FileCategory As String
         Dim fsoId As New FileSystemObject
         Dim crfolder As Folder
         On Error Resume Next
-        Dim FolderIndex As Integer
+        Dim ExtIndex As Integer
         Dim NewCatName As String
         Dim NewCatIndex As Integer
 
@@ -427,7 +427,7 @@ L1:
         Dim cur_file As File
 
         For Each cur_file In crfolder.Files
-            newFile = ""
+            FileCategory = ""
             ExtNM = UCase(ExtName(cur_file.Name, "."))
 
             If ExtNM = "ZIP" Then
@@ -435,39 +435,39 @@ L1:
                 ' Database and image files are ignored. A ZIP or any other unmatched file ends the
                 ' scan with False.
                 If ExtNM = "DB" Or ExtNM = "JPG" Or ExtNM = "GIF" Then
-                    GoTo NextDir2
+                    GoTo NextFile
                 End If
 
-                For FolderIndex = 2 To 20
-                    If sDir(NewCatIndex, FolderIndex) = "" Then
+                For ExtIndex = 2 To 20
+                    If sDir(NewCatIndex, ExtIndex) = "" Then
                         Exit For
                     End If
 
-                    If ExtNM = UCase(sDir(NewCatIndex, FolderIndex)) Then
-                        newFile = sDir(NewCatIndex, 0)
+                    If ExtNM = UCase(sDir(NewCatIndex, ExtIndex)) Then
+                        FileCategory = sDir(NewCatIndex, 0)
                         CatIndex = NewCatIndex
                         Exit For
                     End If
                 Next
             End If
 
-            If newFile = NewCatName Then
+            If FileCategory = NewCatName Then
                 GetFolderCategoryAudioOnly = True
             Else
                 GetFolderCategoryAudioOnly = False
                 GoTo ResSetDir
             End If
-NextDir2:
+NextFile:
         Next cur_file
 
         If crfolder.SubFolders.Count > 0 Then
-            Dim sfIndex As Object
+            Dim SubFolder As Object
             Dim IsAudioOnly As Boolean
 
             ' Every subfolder must be audio-only too. An empty subfolder therefore makes the
             ' parent False.
-            For Each sfIndex In crfolder.SubFolders
-                IsAudioOnly = GetFolderCategoryAudioOnly(sfIndex.Path)
+            For Each SubFolder In crfolder.SubFolders
+                IsAudioOnly = GetFolderCategoryAudioOnly(SubFolder.Path)
 
                 If Not IsAudioOnly Then
                     GetFolderCategoryAudioOnly = False
@@ -492,15 +492,15 @@ ResSetDir:
         Dim crfolder As Folder
         Dim cur_file As File
         On Error Resume Next
-        Dim FolderIndex As Integer
-        Dim ExtIndex As Integer
-        Dim NewCatIndex As Integer
-        Dim NewCatIndex2 As Integer
+        Dim AudioExtIndex As Integer
+        Dim DocExtIndex As Integer
+        Dim AudioCatIndex As Integer
+        Dim DocCatIndex As Integer
         Dim IsAudio As Boolean
         Dim IsDocument As Boolean
 
-        NewCatIndex = 1
-        NewCatIndex2 = FileCheckCount
+        AudioCatIndex = 1
+        DocCatIndex = FileCheckCount
         IsAudio = False
         IsDocument = False
 
@@ -508,40 +508,40 @@ ResSetDir:
         crfolder = fsoId.GetFolder(FldName)
         For Each cur_file In crfolder.Files
             ExtNM = UCase(ExtName(cur_file.Name, "."))
-            For FolderIndex = 2 To 20
-                If sDir(NewCatIndex, FolderIndex) = "" Then
+            For AudioExtIndex = 2 To 20
+                If sDir(AudioCatIndex, AudioExtIndex) = "" Then
                     Exit For
                 End If
 
-                If ExtNM = UCase(sDir(NewCatIndex, FolderIndex)) Then
+                If ExtNM = UCase(sDir(AudioCatIndex, AudioExtIndex)) Then
                     IsAudio = True
-                    GoTo NextDir
+                    GoTo NextFile
                 End If
             Next
 
-            For ExtIndex = 2 To 20
-                If sDir(NewCatIndex2, ExtIndex) = "" Then
+            For DocExtIndex = 2 To 20
+                If sDir(DocCatIndex, DocExtIndex) = "" Then
                     Exit For
                 End If
 
-                If ExtNM = UCase(sDir(NewCatIndex2, ExtIndex)) Then
+                If ExtNM = UCase(sDir(DocCatIndex, DocExtIndex)) Then
                     IsDocument = True
                     Exit For
                 End If
             Next
 
-NextDir:
+NextFile:
         Next cur_file
-        Dim sfIndex As Object
+        Dim SubFolder As Object
 
         If crfolder.SubFolders.Count > 0 Then
             Dim Idx As Integer
 
-            For Each sfIndex In crfolder.SubFolders
+            For Each SubFolder In crfolder.SubFolders
                 ' Subfolders holding book metadata are collected, not counted as audio or
                 ' documents. Their names are appended with no separator, e.g. "NLS" then "DAISY"
                 ' gives "NLSDAISY".
-                GetFolderCategoryDaisy(sfIndex.Path)
+                GetFolderCategoryDaisy(SubFolder.Path)
                 If SubNM <> "" Then
                     sDaisyFolder = sDaisyFolder & SubNM
                     ' Cleared so later checks and the caller do not see this subfolder's category.
@@ -549,7 +549,7 @@ NextDir:
                 Else
                     ' Recursion stops once both kinds are known.
                     If Not IsAudio Or Not IsDocument Then
-                        Idx = GetFolderCategoryAudioDocument(sfIndex.Path)
+                        Idx = GetFolderCategoryAudioDocument(SubFolder.Path)
 
                         If Idx = 1 Then
                             IsAudio = True
@@ -591,11 +591,11 @@ NextDir:
     ''' non-Audible file ends the scan with False.
     ''' </summary>
     Function GetFolderCategoryAudibleOnly(ByVal FldName As String) As Boolean
-        Dim newFile As String
+        Dim FileCategory As String
         Dim fsoId As New FileSystemObject
         Dim crfolder As Folder
         On Error Resume Next
-        Dim FolderIndex As Integer
+        Dim ExtIndex As Integer
         Dim NewCatIndex As Integer
 
         GetFolderCategoryAudibleOnly = False
@@ -603,27 +603,27 @@ NextDir:
         Dim cur_file As File
 
         For Each cur_file In crfolder.Files
-            newFile = ""
+            FileCategory = ""
 
             ExtNM = UCase(ExtName(cur_file.Name, "."))
 
             If ExtNM = "ZIP" Then
             Else
                 NewCatIndex = 2
-                For FolderIndex = 2 To 20
-                    If sDir(NewCatIndex, FolderIndex) = "" Then
+                For ExtIndex = 2 To 20
+                    If sDir(NewCatIndex, ExtIndex) = "" Then
                         Exit For
                     End If
 
-                    If ExtNM = UCase(sDir(NewCatIndex, FolderIndex)) Then
-                        newFile = sDir(NewCatIndex, 0)
+                    If ExtNM = UCase(sDir(NewCatIndex, ExtIndex)) Then
+                        FileCategory = sDir(NewCatIndex, 0)
                         CatIndex = NewCatIndex
                         Exit For
                     End If
                 Next
             End If
 
-            If newFile = "Audible" Then
+            If FileCategory = "Audible" Then
                 GetFolderCategoryAudibleOnly = True
             Else
                 GetFolderCategoryAudibleOnly = False
@@ -634,11 +634,11 @@ NextDir:
         ' Audible-only. A folder with no files and no subfolders gives False.
         If Not GetFolderCategoryAudibleOnly Then
             If crfolder.SubFolders.Count > 0 Then
-                Dim sfIndex As Object
+                Dim SubFolder As Object
                 Dim IsAudibleOnly As Boolean
 
-                For Each sfIndex In crfolder.SubFolders
-                    IsAudibleOnly = GetFolderCategoryAudibleOnly(sfIndex.Path)
+                For Each SubFolder In crfolder.SubFolders
+                    IsAudibleOnly = GetFolderCategoryAudibleOnly(SubFolder.Path)
 
                     If Not IsAudibleOnly Then
                         GetFolderCategoryAudibleOnly = False

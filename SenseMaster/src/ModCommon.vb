@@ -109,7 +109,7 @@ Module ModCommon
 		DetailFolderInfo = lFilSize
 	End Function
 	
-	Public Function DetailFolderInfo1(ByVal FolderNM As String) As Long
+	Public Function DetailFolderTreeInfo(ByVal FolderNM As String) As Long
 		
 		Dim lFilSize As Long
         Dim fso As New Scripting.FileSystemObject
@@ -141,7 +141,7 @@ Module ModCommon
 						Exit Function
 					End If
 					FolderInfo.FoldCount = FolderInfo.FoldCount + 1
-					lFilSize = lFilSize + DetailFolderInfo1((child.Path))
+					lFilSize = lFilSize + DetailFolderTreeInfo((child.Path))
 				Next child
 			End If
 		End If
@@ -150,7 +150,7 @@ Module ModCommon
 		foSub = Nothing
         fso = Nothing
 		
-		DetailFolderInfo1 = lFilSize
+		DetailFolderTreeInfo = lFilSize
 	End Function
 	
 	Public Sub WorkIn(ByRef Frm As System.Windows.Forms.Form)

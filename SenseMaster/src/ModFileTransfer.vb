@@ -12,7 +12,7 @@ Module ModFileTransfer
    Public FTMode As Integer
    Public tFileCnt As Integer
    Public wFileCnt As Integer
-   Public wFmTemp As String
+   Public wFmDaisy As String
    Public wFmAudioDocument As String
 
    Public Sub SetTransferList()
@@ -50,7 +50,7 @@ Module ModFileTransfer
                                           ByVal rStatusInfo As TextBox, ByVal rButton As Button) As Integer
       On Error Resume Next
       Dim I, J, Y As Integer
-      Dim sDir, tDir, wStr, tName As String
+      Dim FmDir, tDir, wStr, tName As String
       Dim TL As ListView = FileTransfer.TList
 
       tProg.Maximum = tFileSize
@@ -72,7 +72,7 @@ Module ModFileTransfer
       For I = 0 To TL.Items.Count - 1
          If WorkFlag = False Then Exit For
          If TL.Items(I).SubItems(8).Text = "Z" Then
-            sDir = TL.Items(I).SubItems(5).Text
+            FmDir = TL.Items(I).SubItems(5).Text
             tDir = ExtListDir & "\" & Mid(TL.Items(I).SubItems(6).Text, 1, Len(TL.Items(I).SubItems(6).Text) - 4)
             If System.IO.Directory.Exists(tDir) = True Then
                For J = 2 To 9999
@@ -92,7 +92,7 @@ Module ModFileTransfer
             ExtFolder_Add(tDir)
 
             ExtMode = "E"
-            ExtractZipFile(tDir, sDir, tProg, rStatus)
+            ExtractZipFile(tDir, FmDir, tProg, rStatus)
             System.Windows.Forms.Application.DoEvents()
 
             System.Threading.Thread.Sleep(25)
@@ -122,7 +122,7 @@ Module ModFileTransfer
             Case "F", "Z-E_Fail"
                FolderInfo.FileCount = 1
             Case Else
-               Call DetailFolderInfo1(TL.Items(I).SubItems(5).Text)
+               Call DetailFolderTreeInfo(TL.Items(I).SubItems(5).Text)
          End Select
          tFileCnt = tFileCnt + FolderInfo.FileCount
       Next
@@ -137,23 +137,23 @@ Module ModFileTransfer
       For I = 0 To TL.Items.Count - 1
          If WorkFlag = False Then Exit For
          If TL.Items(I).SubItems(8).Text <> "Z-E_Fail" Then
-            sDir = TL.Items(I).SubItems(5).Text
+            FmDir = TL.Items(I).SubItems(5).Text
             If TL.Items(I).SubItems(8).Text = "F" Then
                tDir = tDrive & GetTransferFolder(TL.Items(I).SubItems(1).Text) & TL.Items(I).SubItems(6).Text
-               wFmTemp = ""
-               Call CopyFileTransfer(sDir, tDir, tProg, cProg, "1", rStatus, rStatusInfo)
+               wFmDaisy = ""
+               Call CopyFileTransfer(FmDir, tDir, tProg, cProg, "1", rStatus, rStatusInfo)
                wCnt = wCnt + 1
             End If
             If TL.Items(I).SubItems(8).Text = "D" Or TL.Items(I).SubItems(8).Text = "Z" Then
                tDir = TL.Items(I).SubItems(10).Text
-               wFmTemp = TL.Items(I).SubItems(12).Text
+               wFmDaisy = TL.Items(I).SubItems(12).Text
                wFmAudioDocument = TL.Items(I).SubItems(11).Text
 
-               If wFmTemp <> "" Or wFmAudioDocument <> "" Then
+               If wFmDaisy <> "" Or wFmAudioDocument <> "" Then
                   tDir = "\"
                End If
 
-               Call CopyFile(sDir, tDir, tProg, cProg, rStatus, rStatusInfo, TL.Items(I).SubItems(1).Text, tDrive)
+               Call CopyFile(FmDir, tDir, tProg, cProg, rStatus, rStatusInfo, TL.Items(I).SubItems(1).Text, tDrive)
             End If
          End If
       Next
@@ -181,13 +181,13 @@ Module ModFileTransfer
       Dim fil As Scripting.File
       Dim fol As Scripting.Folder, fol1 As Scripting.Folder
       Dim subDir, sFile As String
-      Dim gCnt As Integer
+      Dim AudioRow As Integer
       Dim fileExt As String
-      Dim I, J, Y As Integer
+      Dim I, J, DocRow As Integer
       Dim ExtOK, ExtAudioOK, ExtDocumentOK As Boolean
 
-      gCnt = 1
-      Y = 6
+      AudioRow = 1
+      DocRow = 6
 
       '----------- file --------------
       fol = fso.GetFolder(FmFile)
@@ -201,8 +201,8 @@ Module ModFileTransfer
          If FmCate = "Audio" Or FmCate = "Misc audio" Or FmCate = "Audio Books" Or FmCate = "Podcasts" Then
             ExtOK = False
             For I = 2 To 20
-               If sDir(gCnt, I) = "" Then Exit For
-               If fileExt = UCase(sDir(gCnt, I)) Then
+               If sDir(AudioRow, I) = "" Then Exit For
+               If fileExt = UCase(sDir(AudioRow, I)) Then
                   ExtOK = True
                   Exit For
                End If
@@ -212,8 +212,8 @@ Module ModFileTransfer
          If FmCate = "Document" Then
             ExtOK = False
             For I = 2 To 20
-               If sDir(Y, I) = "" Then Exit For
-               If fileExt = UCase(sDir(Y, I)) Then
+               If sDir(DocRow, I) = "" Then Exit For
+               If fileExt = UCase(sDir(DocRow, I)) Then
                   ExtOK = True
                   Exit For
                End If
@@ -225,27 +225,27 @@ Module ModFileTransfer
             ExtAudioOK = False
 
             For I = 2 To 20
-               If sDir(Y, I) = "" Then Exit For
-               If fileExt = UCase(sDir(Y, I)) Then
+               If sDir(DocRow, I) = "" Then Exit For
+               If fileExt = UCase(sDir(DocRow, I)) Then
                   ExtDocumentOK = True
                   ExtOK = True
-                  sFile = sDir(Y, 1)
+                  sFile = sDir(DocRow, 1)
                   Exit For
                End If
             Next
 
             For J = 2 To 20
-               If sDir(gCnt, J) = "" Then Exit For
-               If fileExt = UCase(sDir(gCnt, J)) Then
+               If sDir(AudioRow, J) = "" Then Exit For
+               If fileExt = UCase(sDir(AudioRow, J)) Then
                   ExtAudioOK = True
                   ExtOK = True
-                  sFile = sDir(gCnt, 1)
+                  sFile = sDir(AudioRow, 1)
                   Exit For
                End If
             Next
          End If
 
-         If ((FmCate = "BookShare" Or FmCate = "NLS" Or FmCate = "RFB&D") AndAlso wFmTemp <> "") Or (FmCate = "DAISY" AndAlso wFmAudioDocument <> "") Then
+         If ((FmCate = "BookShare" Or FmCate = "NLS" Or FmCate = "RFB&D") AndAlso wFmDaisy <> "") Or (FmCate = "DAISY" AndAlso wFmAudioDocument <> "") Then
 
          Else
             If ExtOK = True Then
@@ -258,7 +258,7 @@ Module ModFileTransfer
       For Each fol1 In fol.SubFolders
          If WorkFlag = False Then Exit For
          subDir = tDir & fol1.Name & "\"
-         If wFmTemp <> "" Then
+         If wFmDaisy <> "" Then
             If GetFolderCategoryDaisy(fol1.Path) = True Then
                If FmCate = "Audio" Or FmCate = "Misc audio" Or FmCate = "Audio Books" Or FmCate = "Podcasts" Or FmCate = "Document" Then
                ElseIf FmCate = "ALL" Then

@@ -167,7 +167,7 @@ Module ModMain
         Dim dGubn As String
         Dim iIndex As Integer
         Dim Daisy As Boolean
-        Dim SourceFolder As String
+        Dim TargetFolder As String
         Dim SubData As String
         Dim temp As ColumnHeader
         Dim CumCnt As Integer
@@ -193,32 +193,32 @@ Module ModMain
                     ' ALL, is chosen later.
                     If SubData = "Podcasts" And (dGubn = "Audio" Or dGubn = "Misc audio" Or dGubn = "Audio Books" Or Daisy = True) Then
                         sl.Items(iIndex).SubItems(1).Text = SubData
-                        SourceFolder = GetTransferFolder(SubData)
-                        sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                        TargetFolder = GetTransferFolder(SubData)
+                        sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                     ElseIf SubData = "Misc audio" And (dGubn = "Audio" Or dGubn = "Podcasts" Or dGubn = "Audio Books" Or Daisy = True) Then
                         sl.Items(iIndex).SubItems(1).Text = SubData
-                        SourceFolder = GetTransferFolder(SubData)
-                        sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                        TargetFolder = GetTransferFolder(SubData)
+                        sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                     ElseIf SubData = "Audio" And (dGubn = "Misc audio" Or dGubn = "Podcasts" Or dGubn = "Audio Books" Or Daisy = True) Then
                         sl.Items(iIndex).SubItems(1).Text = SubData
-                        SourceFolder = GetTransferFolder(SubData)
-                        sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                        TargetFolder = GetTransferFolder(SubData)
+                        sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                     ElseIf SubData = "Audio Books" And (dGubn = "Misc audio" Or dGubn = "Podcasts" Or dGubn = "Audio" Or Daisy = True) Then
                         sl.Items(iIndex).SubItems(1).Text = SubData
-                        SourceFolder = GetTransferFolder(SubData)
-                        sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                        TargetFolder = GetTransferFolder(SubData)
+                        sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                     ElseIf SubData = "Document" And Daisy = True Then
                         sl.Items(iIndex).SubItems(1).Text = SubData
-                        SourceFolder = GetTransferFolder(SubData)
-                        sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                        TargetFolder = GetTransferFolder(SubData)
+                        sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                     ElseIf (SubData = "BookShare" Or SubData = "NLS" Or SubData = "RFB&D" Or SubData = "DAISY") AndAlso sl.Items(iIndex).SubItems(12).Text <> "" Then
                         ' InStr is a substring test, so the filter matches any column-12 text that
                         ' contains it. Rows without a match are skipped.
                         CumCnt = InStr(sl.Items(iIndex).SubItems(12).Text, SubData)
                         If CumCnt > 0 Then
                             sl.Items(iIndex).SubItems(1).Text = SubData
-                            SourceFolder = GetTransferFolder(SubData)
-                            sl.Items(iIndex).SubItems(10).Text = SourceFolder & sl.Items(iIndex).SubItems(6).Text & "\"
+                            TargetFolder = GetTransferFolder(SubData)
+                            sl.Items(iIndex).SubItems(10).Text = TargetFolder & sl.Items(iIndex).SubItems(6).Text & "\"
                         Else
                             Continue For
                         End If

@@ -7,17 +7,17 @@ Module ModProcess
     Public Function IsRunProcess(ByVal ProcNM As String, Optional ByVal KillFlag As Boolean = False) As Boolean
         Dim ProcessList As System.Diagnostics.Process()
         ProcessList = System.Diagnostics.Process.GetProcessesByName(ProcNM)
-        Dim ProcStart As System.Diagnostics.Process
+        Dim Proc As System.Diagnostics.Process
         Dim Cnt As Int32 = 0
         Dim Self As System.Diagnostics.Process = Nothing
-        For Each ProcStart In ProcessList
-            If ProcStart.MainWindowTitle = Main.Text Then
+        For Each Proc In ProcessList
+            If Proc.MainWindowTitle = Main.Text Then
                 Cnt += 1
                 If KillFlag Then
-                    If ProcStart.Id = System.Diagnostics.Process.GetCurrentProcess().Id Then
-                        Self = ProcStart
+                    If Proc.Id = System.Diagnostics.Process.GetCurrentProcess().Id Then
+                        Self = Proc
                     Else
-                        ProcStart.Kill()
+                        Proc.Kill()
                     End If
                 End If
             End If

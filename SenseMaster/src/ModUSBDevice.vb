@@ -101,15 +101,15 @@ Module ModUSBDevice
     Public Sub GetUSBDrive()
         On Error Resume Next
         LinkDevice = False
-        Dim Diskdrives As Object
-        Dim DeviceID As String
+        Dim Partitions As Object
+        Dim Query As String
         Dim Cmptr As String
         Dim MyObj As Object
         Dim Drives As Object
         Dim Drive As Object
-        Dim DskDrive As Object
-        Dim Diskdrive As Object
-        Dim Associator As Object
+        Dim LogicalDisks As Object
+        Dim Partition As Object
+        Dim LogicalDisk As Object
         Dim Idx As Int16
         For Idx = 0 To 10
             USBDisk(Idx).DeviceID = ""
@@ -130,19 +130,19 @@ Module ModUSBDevice
                 ' Idx counts matching physical drives from 1. Every logical disk of one drive
                 ' writes the same slot, so the last one wins.
                 Idx = Idx + 1
-                DeviceID = "ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & _
+                Query = "ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & _
                     Drive.DeviceID & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition"
-                Diskdrives = MyObj.ExecQuery(DeviceID)
+                Partitions = MyObj.ExecQuery(Query)
 
-                For Each Diskdrive In Diskdrives
-                    DskDrive = MyObj.ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & _
-                        Diskdrive.DeviceID & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
+                For Each Partition In Partitions
+                    LogicalDisks = MyObj.ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & _
+                        Partition.DeviceID & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
 
-                    For Each Associator In DskDrive
-                        USBDisk(Idx).DeviceID = Replace(Associator.DeviceID, ":", "")
+                    For Each LogicalDisk In LogicalDisks
+                        USBDisk(Idx).DeviceID = Replace(LogicalDisk.DeviceID, ":", "")
                         USBDisk(Idx).DeviceNM = ""
                         ' Bytes to megabytes. For example, 2,147,483,648 / 1024 / 1024 = 2048.
-                        USBDisk(Idx).FreeSpace = Associator.FreeSpace / 1024 / 1024
+                        USBDisk(Idx).FreeSpace = LogicalDisk.FreeSpace / 1024 / 1024
                         USBDisk(Idx).TotalSpace = 0.0
                         ' Mid from position Len returns only the last character of PNPDeviceID,
                         ' for example "0" from "...&0".

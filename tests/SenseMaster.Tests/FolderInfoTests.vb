@@ -17,12 +17,12 @@ Public Class FolderInfoTests
     Public Sub CountsFollowTheSearchSubfoldersOption()
         eData(11) = "0"
         FolderInfo.FileCount = 0 : FolderInfo.FoldCount = 0
-        DetailFolderInfo1(Folder)
+        DetailFolderTreeInfo(Folder)
         Assert.That({FolderInfo.FileCount, FolderInfo.FoldCount}, [Is].EqualTo({2, 0}))
 
         eData(11) = "-1"
         FolderInfo.FileCount = 0 : FolderInfo.FoldCount = 0
-        DetailFolderInfo1(Folder)
+        DetailFolderTreeInfo(Folder)
         Assert.That({FolderInfo.FileCount, FolderInfo.FoldCount}, [Is].EqualTo({4, 2}))
         Assert.That(FolderInfo.FoldSize, [Is].EqualTo("4096"), "the size is the folder's own, subfolders included")
     End Sub

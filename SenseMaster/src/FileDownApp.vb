@@ -91,7 +91,7 @@ L0:
 	End Sub
 
 	Public Sub GetAppVersion()
-		NewVerText = GetVersionInfo((HttpServer & RemTxt), True, True)
+		NewVerText = GetVersionInfo(HttpServer & RemTxt, True, True)
 		If NewVerText = "" And DownloadFileSize = 0 Then
 			interConnIs = False
 		End If

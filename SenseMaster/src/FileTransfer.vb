@@ -69,7 +69,7 @@ Public Class FileTransfer
     End Sub
     Private Sub bTransfer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bTransfer.Click
 
-        Dim cnt, ret As Integer
+        Dim cnt As Integer
 
         Try
             ' FailList is cleared from index 1. Index 0 is left as it is.
@@ -106,11 +106,10 @@ Public Class FileTransfer
             ' time. The copy is given the first two characters, so text starting "E:" saves "E"
             ' and passes "E:".
             eData(6) = Mid$(DriveList.Text, 1, 1)
-            ret = 0
             FTMode = 1
             rTransInfoCurrent.Text = mData(31)
             Application.DoEvents()
-            ret = ModFileTransfer.QListFileTransfer(Mid$(DriveList.Text, 1, 2), PBar1, PBar2, rTransInfo, rTransInfoCurrent, bCancel)
+            ModFileTransfer.QListFileTransfer(Mid$(DriveList.Text, 1, 2), PBar1, PBar2, rTransInfo, rTransInfoCurrent, bCancel)
 
             Call WorkOut(Me)
 

@@ -58,8 +58,6 @@ Module ModCategory
             sDir(10, 0) = "DAISY"
         End If
 
-        'region 2
-
         Dim CategoryIndex As Integer
         ' The Document row sits directly after the audio rows, so its index equals FileCheckCount.
         CategoryIndex = FileCheckCount
@@ -87,7 +85,6 @@ Module ModCategory
             sDir(10, 1) = "\DAISY\"
         End If
 
-        'region 3
         For i = 1 To k
             If Main.dwLocaleID = 18 _
                 Or Main.dwLocaleID = 1042 _
@@ -176,10 +173,7 @@ Module ModCategory
                 GoTo L0
             End If
 
-            Dim IsAudio As Boolean
-
-            IsAudio = GetFolderCategoryAudioOnly(fName)
-            If IsAudio Then
+            If GetFolderCategoryAudioOnly(fName) Then
                 ' An audio-only folder takes the category picked in CatFilter when that is an
                 ' audio category. GetFolderCategoryAudioOnly tests against the same choice.
                 If Main.CatFilter.Text = "Podcasts" Or Main.CatFilter.Text = "Audio Books" Or Main.CatFilter.Text = "Misc audio" Then
@@ -188,10 +182,7 @@ Module ModCategory
                     SubNM = "Audio"
                 End If
             Else
-                Dim IsAudible As Boolean
-                IsAudible = GetFolderCategoryAudibleOnly(fName)
-
-                If IsAudible Then
+                If GetFolderCategoryAudibleOnly(fName) Then
                     SubNM = "Audible"
                 Else
                     Dim ContentKind As Integer
@@ -288,7 +279,7 @@ L1:
                 ByteData = My.Computer.FileSystem.ReadAllBytes(cur_file.Path)
                 ' Files starting with the bytes 239, 187, 191 are read whole as text. All others
                 ' go through a file handle.
-                If ByteData(0) Like 239 And ByteData(1) Like 187 And ByteData(2) Like 191 Then
+                If ByteData(0) = 239 And ByteData(1) = 187 And ByteData(2) = 191 Then
                     FileString = My.Computer.FileSystem.ReadAllText(cur_file.Path, Encoding.UTF32)
                 Else
 
@@ -352,7 +343,7 @@ L1:
                 FileString = ""
                 FileNumber = FreeFile()
                 ByteData = My.Computer.FileSystem.ReadAllBytes(cur_file.Path)
-                If ByteData(0) Like 239 And ByteData(1) Like 187 And ByteData(2) Like 191 Then
+                If ByteData(0) = 239 And ByteData(1) = 187 And ByteData(2) = 191 Then
                     FileString = My.Computer.FileSystem.ReadAllText(cur_file.Path, Encoding.UTF32)
                 Else
                     FileOpen(FileNumber, cur_file.Path, OpenMode.Input)
@@ -462,14 +453,11 @@ NextFile:
 
         If crfolder.SubFolders.Count > 0 Then
             Dim SubFolder As Object
-            Dim IsAudioOnly As Boolean
 
             ' Every subfolder must be audio-only too. An empty subfolder therefore makes the
             ' parent False.
             For Each SubFolder In crfolder.SubFolders
-                IsAudioOnly = GetFolderCategoryAudioOnly(SubFolder.Path)
-
-                If Not IsAudioOnly Then
+                If Not GetFolderCategoryAudioOnly(SubFolder.Path) Then
                     GetFolderCategoryAudioOnly = False
                     GoTo ResSetDir
                 Else
@@ -635,12 +623,9 @@ NextFile:
         If Not GetFolderCategoryAudibleOnly Then
             If crfolder.SubFolders.Count > 0 Then
                 Dim SubFolder As Object
-                Dim IsAudibleOnly As Boolean
 
                 For Each SubFolder In crfolder.SubFolders
-                    IsAudibleOnly = GetFolderCategoryAudibleOnly(SubFolder.Path)
-
-                    If Not IsAudibleOnly Then
+                    If Not GetFolderCategoryAudibleOnly(SubFolder.Path) Then
                         GetFolderCategoryAudibleOnly = False
                         GoTo GetResetDir
                     Else

@@ -141,7 +141,7 @@ Module ModCommon
 						Exit Function
 					End If
 					FolderInfo.FoldCount = FolderInfo.FoldCount + 1
-					lFilSize = lFilSize + DetailFolderTreeInfo((child.Path))
+					lFilSize = lFilSize + DetailFolderTreeInfo(child.Path)
 				Next child
 			End If
 		End If

@@ -132,8 +132,8 @@ Module ModEnvInfo
 		Try
 			fPath = My.Application.Info.DirectoryPath & "\Data\AppFiles\BasicInfo.TXT"
 			FileOpen(1, fPath, OpenMode.Output, OpenAccess.Default)
-            If IsNumeric(eData(4)) = False Then eData(4) = CStr(0)
-            If IsNumeric(eData(5)) = False Then eData(5) = CStr(0)
+            If IsNumeric(eData(4)) = False Then eData(4) = "0"
+            If IsNumeric(eData(5)) = False Then eData(5) = "0"
 			PrintLine(1, ("P1" & eData(1)))
 			PrintLine(1, ("P2" & eData(2)))
 			PrintLine(1, ("D1" & eData(3)))

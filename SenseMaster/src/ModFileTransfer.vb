@@ -76,9 +76,7 @@ Module ModFileTransfer
             tDir = ExtListDir & "\" & Mid(TL.Items(I).SubItems(6).Text, 1, Len(TL.Items(I).SubItems(6).Text) - 4)
             If System.IO.Directory.Exists(tDir) = True Then
                For J = 2 To 9999
-                  tName = tDir & " ("
-                  tName = tName & J
-                  tName = tName & ")"
+                  tName = tDir & " (" & J & ")"
                   If System.IO.Directory.Exists(tName) = False Then
                      tDir = tName
                      Exit For
@@ -157,7 +155,6 @@ Module ModFileTransfer
             End If
          End If
       Next
-      J = wCnt
       wStr = mData(36) & ". " & mData(37) & ": " & Format(tFileCnt, "#,##0") & ", " & mData(38) & ": " & Format(wFileCnt, "#,##0")
       If tFileCnt <> wFileCnt Then
          wStr = wStr & ", " & mData(39) & ": " & Format(tFileCnt - wFileCnt, "#,##0")
@@ -172,7 +169,7 @@ Module ModFileTransfer
       rStatusInfo.Text = wStr
       rButton.Focus()
       System.Windows.Forms.Application.DoEvents()
-      Return J
+      Return wCnt
    End Function
 
    Public Function CopyFile(ByVal FmFile As String, ByVal tDir As String, ByVal tProg As ProgressBar, ByVal cProg As ProgressBar, _
@@ -292,7 +289,6 @@ Module ModFileTransfer
       wFileCnt = wFileCnt + 1
 
       ToFile = System.IO.Path.GetFullPath(ToFile)
-      tFile = ""
       tFile = ExtName(ToFile, "\")
       tDir = Mid(ToFile, 1, Len(ToFile) - Len(tFile) - 1)
       If System.IO.File.Exists(ToFile) = True Then

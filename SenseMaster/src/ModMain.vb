@@ -35,10 +35,9 @@ Module ModMain
                     CatIndex = 0
                     GetCategoryInfo(False, FolderIs.Path)
 
-                    ' This reads as (SubNM = "") = False. A folder is listed when it has a
-                    ' category or a DAISY-family value. Otherwise it is only searched deeper, as
-                    ' in the Else branch.
-                    If SubNM = "" = False Or sDaisyFolder = "" = False Then '카테고리 값이 나오면
+                    ' A folder is listed when it has a category or a DAISY-family value. Otherwise
+                    ' it is only searched deeper, as in the Else branch.
+                    If SubNM <> "" Or sDaisyFolder <> "" Then '카테고리 값이 나오면
                         ' A DAISY-family folder with no category takes that name as its category.
                         ' Column 12 then stays empty for it.
                         If (sDaisyFolder = "DAISY" Or sDaisyFolder = "NLS" Or sDaisyFolder = "RFB&D" Or sDaisyFolder = "BookShare") And SubNM = "" Then
@@ -169,7 +168,6 @@ Module ModMain
         Dim Daisy As Boolean
         Dim TargetFolder As String
         Dim SubData As String
-        Dim temp As ColumnHeader
         Dim CumCnt As Integer
 
         SubData = Main.CatFilter.Text
@@ -187,7 +185,7 @@ Module ModMain
                 End If
                 ' Rows of another category are either reassigned to the chosen audio, Document or
                 ' DAISY-family category, or skipped.
-                If SubData <> "ALL" And SubData <> dGubn = True Then
+                If SubData <> "ALL" And SubData <> dGubn Then
                     ' Each reassignment writes into the SList row itself, changing its category
                     ' and destination. The row keeps the new values when another filter, including
                     ' ALL, is chosen later.
@@ -256,8 +254,7 @@ Module ModMain
             ' Columns from index 5 onward are removed from the end backwards, so removals don't
             ' shift columns still to be visited. Subitem data stays on the rows.
             For iIndex = .Columns.Count - 1 To 5 Step -1
-                temp = .Columns(iIndex)
-                .Columns.Remove(temp)
+                .Columns.Remove(.Columns(iIndex))
             Next
             .Enabled = IIf(.Items.Count = 0, False, True)
         End With
@@ -307,7 +304,6 @@ Module ModMain
     End Sub
     
     Sub File2Queue(ByVal fInx As Integer)
-        Dim temp As ColumnHeader
         Dim CumCnt As Integer
         Dim fl As ListView = Main.FList
         With Main.QList
@@ -320,8 +316,7 @@ Module ModMain
             fl.Items(fInx).SubItems(3).Text = "ADD"
             fl.Items(fInx).ImageIndex = GetImageIndex("ADD", "")
             For CumCnt = .Columns.Count - 1 To 5 Step -1
-                temp = .Columns(CumCnt)
-                .Columns.Remove(temp)
+                .Columns.Remove(.Columns(CumCnt))
             Next
             QListTitleInfo()
         End With
@@ -346,7 +341,7 @@ Module ModMain
         With vlist
             ' Rows are matched by full path alone, and only the first match is touched.
             ' SetFileListQueue also requires the category to match.
-            For iIndex = 0 To .Items.Count - 1 : If .Items(iIndex).SubItems(5).Text = cpFolder = True Then
+            For iIndex = 0 To .Items.Count - 1 : If .Items(iIndex).SubItems(5).Text = cpFolder Then
                     If qGubn = "F" Then
                         .Items(iIndex).Remove()
                         Main.FList.Items(sInx).SubItems(3).Text = ""

@@ -38,7 +38,6 @@ Module ModUSBDevice
         On Error Resume Next
 
         Dim USBHubs As Object
-        Dim HubObj As Object
         Dim Cmptr As String
         Dim MyObj As Object
         Dim Hub As Object
@@ -96,7 +95,6 @@ Module ModUSBDevice
         SetTransferBtn()
         MyObj = Nothing
         USBHubs = Nothing
-        HubObj = Nothing
     End Sub
     Public Sub GetUSBDrive()
         On Error Resume Next

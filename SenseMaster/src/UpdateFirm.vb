@@ -151,7 +151,6 @@ Public Class UpdateFirm
             End If
 
             rStatus.Text = mData(43) & " (" & My.Resources.SenseMaster.COMMON_FILE & My.Resources.SenseMaster.COMMON_SIZE & ": " & FileSizeIs(DownloadFileSize) & ")"
-            Dim DownPer As Integer = (DownloadFileSize / 1048576) * 100
             DownFlag = True
             System.Windows.Forms.Application.DoEvents()
             DownFlag = GetDownloadFile(DownloadFile, LocDownFile)
@@ -254,7 +253,6 @@ Public Class UpdateFirm
             If (fUpdateF = "N") Or (EscTransfer = True) Then Exit Function
             fUpdateF = "T"
             fld = fso.GetFolder(SelFolder)
-            '################----------------#########################-----------############################################3
             For Each fil In fld.Files
                 If Not CopyFileTransfer(fil.Path, FirmDrive & "\" & SubFolder & fil.Name, PBar1, PBar2, "F", FileTransfer.rTransInfo, FileTransfer.rTransInfoCurrent) Then Result = Result + 1
                 If (fUpdateF = "N") Or (EscTransfer = True) Then Exit For
@@ -314,7 +312,6 @@ Public Class UpdateFirm
 
     Private Function bTransChk(Optional ByVal FileNM As String = "") As Boolean
         If FileNM = "" Then FileNM = NewVerText
-        Dim LaVersion As Boolean
         LocDownFile = LocFolder & SI.Path.GetFileName(Replace(FileNM, "\", "/"))
         Dim FileReadyIs, FirmDriveSub As Boolean
         bTransfer.Enabled = False
@@ -322,11 +319,6 @@ Public Class UpdateFirm
         FileReadyIs = SI.File.Exists(LocDownFile)
 
         FirmDriveSub = SetFirmDrive()
-        If FileReadyIs = True And FirmDriveSub = True Then
-            LaVersion = True
-        Else
-            LaVersion = False
-        End If
-        Return LaVersion
+        Return FileReadyIs And FirmDriveSub
     End Function
 End Class

@@ -8,7 +8,7 @@ namespace EXFOLDERVIEWLib
     /// </summary>
     [ComImport]
     [Guid("68A0DD65-31CF-41F4-BBDB-9F8EED47265F")]
-    [TypeLibType(4288)]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface IExFolderCombo
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime)]

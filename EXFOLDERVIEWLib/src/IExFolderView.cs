@@ -9,7 +9,7 @@ namespace EXFOLDERVIEWLib
     /// </summary>
     [Guid("A76820AF-F2CB-4C27-8FDD-DB1B75201B52")]
     [ComImport]
-    [TypeLibType(4288)]
+    [TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface IExFolderView
     {
         /// <summary>

@@ -9,7 +9,7 @@ namespace EXFOLDERVIEWLib
     [ComImport]
     [InterfaceType(2)]
     [Guid("55BB82D9-77EB-40F8-BC6C-6BEDCFF41318")]
-    [TypeLibType(4096)]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface _IExFolderComboEvents
     {
         /// <summary>

@@ -72,6 +72,11 @@ L0:
 		FileVersionIs = RetStr
 	End Function
 	
+	''' <summary>Where a file the server names is saved: its name alone, in LocFolder.</summary>
+	Public Function LocalDownloadFile(ByVal ServerFile As String) As String
+		Return LocFolder & IO.Path.GetFileName(Replace(ServerFile, "\", "/"))
+	End Function
+	
 	Public Sub SetEnvInfoApp()
         If Main.dwLocaleID = 18 Or Main.dwLocaleID = 1042 Then
             HttpServer = "HTTP://www.intl-updates.example"

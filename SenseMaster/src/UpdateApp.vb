@@ -118,7 +118,7 @@ Public Class UpdateApp
             Application.DoEvents()
 
             DownloadFile = HttpServer & "/Upgrade/SenseMaster/" & NewVerText
-            LocDownFile = LocFolder & IO.Path.GetFileName(Replace(NewVerText, "\", "/"))
+            LocDownFile = LocalDownloadFile(NewVerText)
             IO.File.Delete(LocDownFile)
             msgtext = GetVersionInfo(DownloadFile, False, True)
             If msgtext = "" And DownloadFileSize = 0 And Not AutoDown Then

@@ -139,7 +139,7 @@ Public Class UpdateFirm
             Else
                 DownloadFile = HttpServer & "/Upgrade/SenseMaster/" & NewVerText
             End If
-            LocDownFile = LocFolder & SI.Path.GetFileName(Replace(NewVerText, "\", "/"))
+            LocDownFile = LocalDownloadFile(NewVerText)
             SI.File.Delete(LocDownFile)
             Dim ReceiveStr As String = GetVersionInfo(DownloadFile, False, True)
             If ReceiveStr = "" And DownloadFileSize = 0 Then
@@ -312,7 +312,7 @@ Public Class UpdateFirm
 
     Private Function bTransChk(Optional ByVal FileNM As String = "") As Boolean
         If FileNM = "" Then FileNM = NewVerText
-        LocDownFile = LocFolder & SI.Path.GetFileName(Replace(FileNM, "\", "/"))
+        LocDownFile = LocalDownloadFile(FileNM)
         Dim FileReadyIs, FirmDriveSub As Boolean
         bTransfer.Enabled = False
         lLasVersion.Text = FileVersionIs(NewVerText)
